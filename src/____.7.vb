@@ -9,6 +9,7 @@ Imports Newtonsoft.Json
 Public Class 淘宝挖词
 
     Private flag
+    Private url, bz, s
     Private runThread As System.Threading.Thread
 
     ''' <summary>

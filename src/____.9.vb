@@ -102,6 +102,7 @@ errhand:
         Next
     End Sub
 
+    Delegate Sub wt()
     Private Sub weituo(b As String)
         ' BeginInvoke queues chashu on the UI thread, since it reads the grid and check boxes.
         Me.BeginInvoke(New wt(Sub() chashu()))

@@ -757,7 +757,7 @@ L0:     '网页加载成功后，返回网页htm，该htm网页为UTF-8编码
         Dim excelbook As XSSFWorkbook = New XSSFWorkbook()
         Dim sheet As ISheet = excelbook.CreateSheet("data")
         Dim row1 As IRow = sheet.CreateRow(0)
-        Dim i, str, cell As Object
+        Dim i As Integer, str, cell As Object
 
         Dim saveFileDialog1 As New SaveFileDialog
         saveFileDialog1.Filter = "Excel Files|*.xlsx"

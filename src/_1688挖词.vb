@@ -1,0 +1,2 @@
+Public Class _1688挖词
+End Class

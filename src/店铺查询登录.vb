@@ -1,0 +1,2 @@
+Public Class 店铺查询登录
+End Class

@@ -1,0 +1,2 @@
+Public Class 批量生成二维码
+End Class

@@ -1,0 +1,2 @@
+Public Class 挖词自定义
+End Class

@@ -1,0 +1,2 @@
+Public Class 淘宝搜索IE
+End Class

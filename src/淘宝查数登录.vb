@@ -1,0 +1,2 @@
+Public Class 淘宝查数登录
+End Class

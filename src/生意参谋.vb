@@ -1,0 +1,2 @@
+Public Class 生意参谋
+End Class

@@ -1,0 +1,2 @@
+Public Class 生意参谋登陆2
+End Class

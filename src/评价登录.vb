@@ -1,0 +1,3 @@
+Public Class 评价登录
+    Public sellerId
+End Class

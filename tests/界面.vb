@@ -1,0 +1,75 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True, MaxParallelThreads:=1)>
+
+''' <summary>
+''' Drives the program as a user does: the main window's entries, the tools' buttons and the modal
+''' dialogs they raise. Each test closes every form it opened, so the next one starts afresh.
+''' </summary>
+Public MustInherit Class 界面
+    Implements IDisposable
+
+    Private main As telletro.工具箱
+    Private WithEvents timer As New Timer With {.Interval = 100}
+    Private files As New Queue(Of String)
+    ''' <summary>The texts of the message boxes answered so far.</summary>
+    Protected 消息 As New List(Of String)
+
+    ''' <summary>Clicks the main window's entry for a tool and returns the form it shows.</summary>
+    Protected Function 打开(tool As String) As Form
+        If main Is Nothing Then
+            main = New telletro.工具箱()
+            main.Show()
+        End If
+        CType(main.Controls.Find(tool, True)(0), Button).PerformClick()
+        Return 窗体(tool)
+    End Function
+
+    Protected Function 窗体(name As String) As Form
+        Return Application.OpenForms.Cast(Of Form).First(Function(f) f.Name = name)
+    End Function
+
+    Protected Shared Function 控件(form As Form, name As String) As Object
+        Return form.Controls.Find(name, True)(0)
+    End Function
+
+    ''' <summary>Clicks a button; message boxes it raises are closed and file dialogs get the given names.</summary>
+    Protected Sub 点击(form As Form, button As String, ParamArray names() As String)
+        For Each name In names
+            files.Enqueue(name)
+        Next
+        timer.Start()
+        CType(控件(form, button), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Sub timer_Tick(sender As Object, e As EventArgs) Handles timer.Tick
+        For Each form In Application.OpenForms.Cast(Of Form).ToList()
+            Select Case form.GetType().Name
+                Case "MessageBoxForm"
+                    消息.Add(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))
+                    form.Close()
+                Case "DialogForm"
+                    Dim boxes = 全部(form).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                    If files.Count = 0 Then
+                        form.Close()
+                    Else
+                        boxes(1).Text = files.Dequeue()
+                        CType(全部(form).First(Function(c) TypeOf c Is Button AndAlso {"&Save", "&Open", "Save", "Open"}.Contains(c.Text)), Button).PerformClick()
+                    End If
+            End Select
+        Next
+    End Sub
+
+    Private Shared Function 全部(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(全部(c)))
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Stop()
+        For Each form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Close()
+        Next
+        Application.DoEvents()
+    End Sub
+End Class
