@@ -83,7 +83,7 @@ Hello1:
             If (l - check) > 20 Then
                 Exit Function
             Else
-                DataGridView1.Rows.Add(TextBox1.Text, Mid(html, check, l - check), "相关词", 1)
+                DataGridView1.Rows.Add(m, Mid(html, check, l - check), "相关词", 1)
             End If
         Next
 
@@ -119,7 +119,7 @@ Hello1:
 
         Dim jsonObj As Json.Linq.JObject = CType(Json.JsonConvert.DeserializeObject(html), Json.Linq.JObject)
         For i As Integer = 0 To jsonObj("s").Count - 1
-            DataGridView1.Rows.Add(TextBox1.Text, jsonObj("s")(i), "下拉词", 1)
+            DataGridView1.Rows.Add(m, jsonObj("s")(i), "下拉词", 1)
         Next
 
         Dim num As Integer = DataGridView1.RowCount
@@ -131,7 +131,7 @@ Hello1:
             html = Replace(html, ");", "")
             Dim subJsonObj As Json.Linq.JObject = CType(Json.JsonConvert.DeserializeObject(html), Json.Linq.JObject)
             For i As Integer = 0 To subJsonObj("s").Count - 1
-                DataGridView1.Rows.Add(TextBox1.Text, subJsonObj("s")(i), "下拉词", 2)
+                DataGridView1.Rows.Add(DataGridView1.Item(1, h).Value.ToString, subJsonObj("s")(i), "下拉词", 2)
             Next
         Next
 

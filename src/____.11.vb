@@ -124,4 +124,8 @@ endstep:
         MsgBox("已完成！")
 
     End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        DataGridView1.Rows.Clear()
+    End Sub
 End Class

@@ -61,6 +61,30 @@ Public MustInherit Class 界面
         Next
     End Sub
 
+    ''' <summary>The grid's rows, each as its cells' texts joined by |.</summary>
+    Protected Shared Function 表格(form As Form, Optional grid As String = "DataGridView1") As List(Of String)
+        Return CType(控件(form, grid), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
+            Select(Function(r) Join(r.Cells.Cast(Of DataGridViewCell).Select(Function(c) If(c.Value, "").ToString()).ToArray(), "|")).ToList()
+    End Function
+
+    ''' <summary>The first sheet of a written .xlsx, each row's cells joined by |.</summary>
+    Protected Shared Function 读表(file As String) As List(Of String)
+        Using stream = IO.File.OpenRead(file)
+            Dim sheet = New NPOI.XSSF.UserModel.XSSFWorkbook(stream).GetSheetAt(0)
+            Return Enumerable.Range(0, sheet.LastRowNum + 1).Select(Function(i) sheet.GetRow(i)).
+                Select(Function(r) Join(Enumerable.Range(0, Math.Max(r.LastCellNum, 0)).Select(Function(j) If(r.GetCell(j)?.ToString(), "")).ToArray(), "|")).ToList()
+        End Using
+    End Function
+
+    ''' <summary>A new path in the temporary folder, for a file the program writes.</summary>
+    Protected Shared Function 临时文件(name As String) As String
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "telletro-tests")
+        IO.Directory.CreateDirectory(folder)
+        Dim file = IO.Path.Combine(folder, name)
+        IO.File.Delete(file)
+        Return file
+    End Function
+
     Private Shared Function 全部(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(全部(c)))
     End Function
