@@ -141,7 +141,7 @@ Public Class 京东挖词
             ' seed gives 9 + 81 + 729 = 819 rows from 1 + 9 + 81 = 91 requests.
             For b = 1 To JsonObject("searchTipList").Count - 1
                 ' Values follow the grid columns: root, keyword, source, level, product count.
-                DataGridView1.Rows.Add(TextBox1.Text, JsonObject("searchTipList")(b)("value")("keyword"), "下拉词", "1", JsonObject("searchTipList")(b)("otherAttr")("tipNumber"))
+                DataGridView1.Rows.Add(arr(a), JsonObject("searchTipList")(b)("value")("keyword"), "下拉词", "1", JsonObject("searchTipList")(b)("otherAttr")("tipNumber"))
 
                 bdurl = System.Web.HttpUtility.UrlEncode(JsonObject("searchTipList")(b)("value")("keyword"), System.Text.Encoding.UTF8)
 
@@ -182,7 +182,7 @@ Public Class 京东挖词
         For j1 = 0 To b
             For j3 = j1 + 1 To b
                 j2 = DataGridView1.RowCount - 1
-                If j3 >= j2 Then
+                If j3 > j2 Then
                     Exit For
                 End If
 
@@ -216,7 +216,7 @@ Public Class 京东挖词
             For j1 = 0 To b
                 count1 = 0
                 j2 = DataGridView1.Rows.Count - 1
-                If j1 >= j2 Then
+                If j1 > j2 Then
                     Exit For
                 End If
                 If InStr(1, DataGridView1.Item(1, j1).Value.ToString(), a(j)) > 0 Then
@@ -234,7 +234,7 @@ Public Class 京东挖词
 
         Next
 1:
-        GroupBox2.Text = "筛选后共有" & DataGridView1.RowCount - 1 & "个关键词"
+        GroupBox2.Text = "筛选后共有" & DataGridView1.RowCount & "个关键词"
 
     End Sub
 
@@ -251,7 +251,7 @@ Public Class 京东挖词
             For j1 = 0 To b
                 count1 = 0
                 j2 = DataGridView1.Rows.Count - 1
-                If j1 >= j2 Then
+                If j1 > j2 Then
                     Exit For
                 End If
                 If InStr(1, DataGridView1.Item(1, j1).Value.ToString(), a(j)) > 0 Then
@@ -267,7 +267,7 @@ Public Class 京东挖词
 
         Next
 1:
-        GroupBox2.Text = "过滤后共有" & DataGridView1.RowCount - 2 & "个关键词"
+        GroupBox2.Text = "过滤后共有" & DataGridView1.RowCount & "个关键词"
 
     End Sub
 

@@ -87,4 +87,36 @@ Public Class 挖词Tests
         点击(form, "Button2")
         Assert.Empty(表格(form))
     End Sub
+
+    <Fact>
+    Sub 京东挖词经淘宝搜索IE挖三层并筛选过滤导出清除()
+        Dim form = 打开("京东挖词")
+        控件(form, "TextBox1").Text = "连衣裙" & vbCrLf & "保温杯"
+        点击(form, "Button1")
+        ' Columns: root, keyword, source, level, item count; each keyword once, at its first level.
+        Dim rows = 表格(form)
+        Assert.Contains("连衣裙|连衣裙夏|下拉词|1|853000", rows)
+        Assert.Contains("连衣裙夏|连衣裙夏季|下拉词|2|502000", rows)
+        Assert.Contains("连衣裙夏季|连衣裙夏季新款|下拉词|3|214000", rows)
+        Assert.Contains("保温杯|保温杯女|下拉词|1|151000", rows)
+        Assert.Equal(rows.Count, rows.Select(Function(r) Split(r, "|")(1)).Distinct().Count())
+        Assert.Equal("挖词结果:" & rows.Count & "个词", 控件(form, "GroupBox2").Text)
+
+        Dim file = 临时文件("京东.xlsx")
+        点击(form, "Button3", file)
+        Assert.Equal({"词根|关键词|来源|层级|宝贝数"}.Concat(rows), 读表(file))
+
+        控件(form, "TextBox1").Text = "女"
+        点击(form, "Button4")
+        Assert.True(表格(form).All(Function(r) Split(r, "|")(1).Contains("女")))
+        Assert.Contains("保温杯女|保温杯女便携|下拉词|2|31000", 表格(form))
+        控件(form, "TextBox1").Text = "便携"
+        点击(form, "Button6")
+        Assert.Equal({"连衣裙女", "连衣裙女夏", "连衣裙女秋冬", "保温杯女"}, 表格(form).Select(Function(r) Split(r, "|")(1)))
+        Assert.Equal("过滤后共有4个关键词", 控件(form, "GroupBox2").Text)
+
+        点击(form, "Button2")
+        Assert.Empty(表格(form))
+        Assert.False(控件(form, "Button3").Enabled)
+    End Sub
 End Class

@@ -79,6 +79,14 @@ Module Sites
                 Next
                 html.Append("</tr></table></div><div id=""foot""><a href=""//help.baidu.com/"">帮助 举报 用户反馈 企业推广 百度首页 使用百度前必读</a></div></body></html>")
                 Return html.ToString()
+            Case "so.m.jd.com"
+                ' The list comes as a JSON string, the typed word first, then the suggestions.
+                Dim q = query("keyword")
+                Dim tips As New JArray(New JObject From {{"value", New JObject From {{"keyword", q}}}, {"otherAttr", New JObject From {{"tipNumber", Count(data, q).ToString()}}}})
+                For Each word In Suggest(data, q)
+                    tips.Add(New JObject From {{"value", New JObject From {{"keyword", word}}}, {"otherAttr", New JObject From {{"tipNumber", Count(data, word).ToString()}}}})
+                Next
+                Return New JObject From {{"searchTipList", tips.ToString(Formatting.None)}}.ToString(Formatting.None)
             Case "www.toutiao.com"
                 Dim q = query("keyword")
                 If path.StartsWith("/search/related") Then Return New JObject From {{"data", New JArray(Suggest(data, q).ToArray())}}.ToString(Formatting.None)
