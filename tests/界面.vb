@@ -76,12 +76,13 @@ Public MustInherit Class 界面
         End Using
     End Function
 
-    ''' <summary>A new path in the temporary folder, for a file the program writes.</summary>
+    ''' <summary>A new path in the temporary folder, for a file or folder; what was there is removed.</summary>
     Protected Shared Function 临时文件(name As String) As String
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "telletro-tests")
         IO.Directory.CreateDirectory(folder)
         Dim file = IO.Path.Combine(folder, name)
         IO.File.Delete(file)
+        If IO.Directory.Exists(file) Then IO.Directory.Delete(file, True)
         Return file
     End Function
 
