@@ -81,8 +81,7 @@ Public MustInherit Class 界面
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "telletro-tests")
         IO.Directory.CreateDirectory(folder)
         Dim file = IO.Path.Combine(folder, name)
-        IO.File.Delete(file)
-        If IO.Directory.Exists(file) Then IO.Directory.Delete(file, True)
+        If IO.Directory.Exists(file) Then IO.Directory.Delete(file, True) Else IO.File.Delete(file)
         Return file
     End Function
 
