@@ -141,6 +141,27 @@ L0:
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-
+        On Error GoTo L0
+        Dim sfd As New SaveFileDialog
+        sfd.Filter = "Excel Files|*.xlsx"
+        If sfd.ShowDialog = DialogResult.Cancel Then Exit Sub
+        Dim book As New NPOI.XSSF.UserModel.XSSFWorkbook
+        Dim sheet As NPOI.SS.UserModel.ISheet = book.CreateSheet("data")
+        Dim row As NPOI.SS.UserModel.IRow = sheet.CreateRow(0)
+        For i = 0 To DataGridView1.Columns.Count - 1
+            row.CreateCell(i).SetCellValue(DataGridView1.Columns(i).HeaderText)
+        Next
+        For r = 0 To DataGridView1.Rows.Count - 1
+            ' Row 0 holds the headers; empty cells get no sheet cell.
+            row = sheet.CreateRow(r + 1)
+            For c = 0 To DataGridView1.Columns.Count - 1
+                If DataGridView1.Item(c, r).Value Is Nothing Then Continue For
+                row.CreateCell(c).SetCellValue(DataGridView1.Item(c, r).Value.ToString)
+            Next
+        Next
+        Dim file As Object = System.IO.File.Create(sfd.FileName)
+        book.Write(file)
+        MsgBox("导出成功")
+L0:
     End Sub
 End Class

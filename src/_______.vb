@@ -78,7 +78,8 @@ L0:
                 DataGridView1.Rows.Add(bt, json("data")("list")(i1)("title").ToString, json("data")("list")(i1)("link").ToString, json("data")("list")(i1)("sale").ToString, json("data")("list")(i1)("cfav").ToString, json("data")("list")(i1)("priceFormat").ToString, json("data")("list")(i1)("props").ToString)
             Next
         Next p
-
+        Button2.Enabled = True
+        Button3.Enabled = True
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

@@ -10,8 +10,8 @@ Public MustInherit Class 界面
     Implements IDisposable
 
     Private main As telletro.工具箱
-    Private WithEvents timer As New Timer With {.Interval = 100}
-    Private files As New Queue(Of String)
+    Protected WithEvents timer As New Timer With {.Interval = 100}
+    Protected files As New Queue(Of String)
     ''' <summary>The texts of the message boxes answered so far.</summary>
     Protected 消息 As New List(Of String)
 

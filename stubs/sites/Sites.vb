@@ -8,6 +8,7 @@ Imports System.Text
 Imports System.Web
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
+Imports QRCoder
 
 Module Sites
     Private dataFile As String
@@ -91,11 +92,76 @@ Module Sites
                 Dim q = query("keyword")
                 If path.StartsWith("/search/related") Then Return New JObject From {{"data", New JArray(Suggest(data, q).ToArray())}}.ToString(Formatting.None)
                 If path.StartsWith("/search_content") Then
+                    ' The articles whose title holds the word, a page from offset on, then the related searches.
+                    Dim articles = data("articles").Where(Function(a) q <> "" AndAlso a("title").ToString().Contains(q)).Skip(CInt(query("offset"))).Take(CInt(If(query("count"), "20")))
+                    Dim entries As New JArray(articles.Select(Function(a) New JObject From {
+                        {"media_name", a("media_name")}, {"media_url", a("media_url")}, {"title", a("title")}, {"url", a("url")},
+                        {"tag", a("tag")}, {"comment_count", a("comment_count")}, {"datetime", a("datetime")}}).ToArray())
                     Dim queries As New JArray(Related(data, q).Take(8).Select(Function(w) New JObject From {{"text", w}}).ToArray())
-                    Return New JObject From {{"data", New JArray(New JObject From {{"queries", queries}, {"cell_type", 38}})}}.ToString(Formatting.None)
+                    entries.Add(New JObject From {{"queries", queries}, {"cell_type", 38}})
+                    Return New JObject From {{"data", entries}}.ToString(Formatting.None)
                 End If
+            Case "club.jd.com"
+                Dim reviews = data("reviews").Where(Function(r) r("item").ToString() = query("productId")).ToList()
+                Dim size = CInt(query("pageSize"))
+                Dim comments = reviews.Skip(CInt(query("page")) * size).Take(size).Select(Function(r) New JObject From {
+                    {"id", r("id")}, {"score", r("score")}, {"content", r("content")}, {"creationTime", r("time")}})
+                Return New JObject From {{"maxPage", Math.Ceiling(reviews.Count / size)}, {"comments", New JArray(comments.ToArray())}}.ToString(Formatting.None)
+            Case "apiv2.yangkeduo.com"
+                ' /operation/CATEGORY/groups: the goods of a category and its sub-categories; prices in fen.
+                Dim category = Split(path, "/")(2)
+                Dim goods = Items(data).Where(Function(i) i("pdd").Any(Function(c) c.ToString() = category)).Skip(CInt(query("offset"))).Take(CInt(query("size")))
+                Return New JObject From {{"goods_list", New JArray(goods.Select(Function(i) New JObject From {
+                    {"goods_id", i("id")}, {"goods_name", i("title")}, {"group", New JObject From {{"price", CInt(CDbl(i("price")) * 100)}, {"customer_num", 2}}},
+                    {"cnt", i("sales")}, {"normal_price", CInt(CDbl(i("reserve")) * 100)}}).ToArray())}}.ToString(Formatting.None)
+            Case "www.aliexpress.com"
+                type = "text/html; charset=utf-8"
+                Dim found = Search(data, query("SearchText"))
+                Select Case query("SortType")
+                    Case "total_tranpro_desc" : found = found.OrderByDescending(Function(i) CInt(i("sales")))
+                    Case "create_desc" : found = found.OrderByDescending(Function(i) i("id").ToString())
+                    Case "total_weight_score_desc" : found = found.OrderByDescending(Function(i) CInt(i("credit")))
+                    Case "price_asc" : found = found.OrderBy(Function(i) CDbl(i("price")))
+                End Select
+                Dim html As New StringBuilder("<html><body><ul class=""list-items"">")
+                For Each i In found.Skip((CInt(query("page")) - 1) * 10).Take(10)
+                    Dim id = i("id").ToString()
+                    html.Append("<li  qrdata=""|" & id & """><div class=""item""><a class=""product"" href=""//www.aliexpress.com/item/" & id & ".html"" title=""" & i("title").ToString() & """ data-product-id=""" & id & """>" & i("title").ToString() & "</a>")
+                    html.Append("<span class=""price"">US $" & i("price").ToString() & "</span><span class=""star"" title=""Star Rating: " & (CInt(i("credit")) / 4).ToString("0.0") & " out of 5""></span>")
+                    html.Append("<a class=""rate-num"">Feedback(" & i("comments").ToString() & ")</a><em>Orders (" & i("sales").ToString() & ")</em>")
+                    html.Append("<a class=""store ""   >" & i("shop").ToString() & "</a></div></li>")
+                Next
+                Return html.Append("</ul></body></html>").ToString()
+            Case "shopapi.mogujie.com"
+                ' /jsonp/goodsAll: a shop's goods, a page at a time, as JSONP.
+                Dim request = JObject.Parse(query("data"))
+                Dim goods = Items(data).Where(Function(i) i("shopId").ToString() = request("shopId").ToString()).ToList()
+                Dim size = CInt(request("pageSize"))
+                Dim list = goods.Skip((CInt(request("page")) - 1) * size).Take(size).Select(Function(i) New JObject From {
+                    {"title", i("title")}, {"link", "https://shop.mogujie.com/detail/" & i("id").ToString()}, {"sale", i("sales")},
+                    {"cfav", i("cfav")}, {"priceFormat", "¥" & i("price").ToString()}, {"props", i("props")}})
+                Return query("callback") & "(" & New JObject From {{"data", New JObject From {{"list", New JArray(list.ToArray())}, {"total", goods.Count}}}}.ToString(Formatting.None) & ")"
+            Case "www.taokouling.com"
+                Dim code = data("codes").FirstOrDefault(Function(c) c("code").ToString() = form("text"))
+                If code Is Nothing Then Return New JObject From {{"code", 0}, {"msg", "淘口令不存在或已过期"}}.ToString(Formatting.None)
+                Dim item = Items(data).First(Function(i) i("id").ToString() = code("item").ToString())
+                Return New JObject From {{"url", "https://item.taobao.com/item.htm?id=" & item("id").ToString()}, {"content", item("title")}, {"validDate", code("valid")}}.ToString(Formatting.None)
+            Case "qr.liantu.com"
+                type = "image/png"
+                Dim code = New QRCodeGenerator().CreateQrCode(query("text"), QRCodeGenerator.ECCLevel.M)
+                Return New PngByteQRCode(code).GetGraphic(Math.Max(1, CInt(If(query("w"), "200")) \ code.ModuleMatrix.Count))
         End Select
         Return Nothing
+    End Function
+
+    Private Function Items(data As JObject) As IEnumerable(Of JToken)
+        Return data("items")
+    End Function
+
+    ''' <summary>The items whose title holds every character of the searched words.</summary>
+    Private Function Search(data As JObject, q As String) As IEnumerable(Of JToken)
+        Dim words = Replace(If(q, ""), "+", "").Replace(" ", "")
+        Return Items(data).Where(Function(i) words <> "" AndAlso words.All(Function(c) i("title").ToString().Contains(c)))
     End Function
 
     ''' <summary>The data's keywords that contain the typed word, most searched first.</summary>
