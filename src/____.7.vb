@@ -179,7 +179,7 @@ Public Class 淘宝挖词
         For i1 = 0 To bz
             For j1 = i1 + 1 To bz
                 s = DataGridView1.RowCount - 1
-                If j1 >= s Then Exit For
+                If j1 > s Then Exit For
                 If DataGridView1.Item(1, i1).Value.ToString = DataGridView1.Item(1, j1).Value.ToString Then
                     Dim aaa = DataGridView1.Item(2, i1).Value
                     Dim bbb = DataGridView1.Item(2, j1).Value
@@ -223,7 +223,7 @@ Public Class 淘宝挖词
             For i1 = 0 To bz
                 For j1 = i1 + 1 To bz
                     s = DataGridView1.RowCount - 1
-                    If j1 >= s Then Exit For
+                    If j1 > s Then Exit For
                     If DataGridView1.Item(1, i1).Value.ToString = DataGridView1.Item(1, j1).Value.ToString Then
                         Dim aaa = DataGridView1.Item(2, i1).Value
                         Dim bbb = DataGridView1.Item(2, j1).Value
@@ -329,7 +329,7 @@ N:
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         On Error GoTo 1
         淘宝查数.DataGridView1.Rows.Clear()
-        For i = 0 To Me.DataGridView1.RowCount - 2
+        For i = 0 To Me.DataGridView1.RowCount - 1
             淘宝查数.DataGridView1.Rows.Add()
             For j = 0 To Me.DataGridView1.ColumnCount - 1
                 淘宝查数.DataGridView1.Item(j, i).Value = Me.DataGridView1.Item(j, i).Value.ToString
@@ -360,7 +360,7 @@ N:
             For j = 0 To d
                 Dim r = 0
                 d = Me.DataGridView1.Rows.Count - 1
-                If j >= d Then Exit For
+                If j > d Then Exit For
                 ' A row whose keyword contains any one of the input words is removed.
                 If InStr(1, Me.DataGridView1.Item(1, j).Value.ToString, jiaoyangcishu(i)) > 0 Then r += 1
                 If r > 0 Then
@@ -371,7 +371,7 @@ N:
             Next
         Next
 N:
-        GroupBox2.Text = "过滤后共有" & Me.DataGridView1.RowCount - 2 & "个关键词"
+        GroupBox2.Text = "过滤后共有" & Me.DataGridView1.RowCount & "个关键词"
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -384,7 +384,7 @@ N:
             For j = 0 To t
                 Dim r = 0
                 t = Me.DataGridView1.Rows.Count - 1
-                If j >= t Then Exit For
+                If j > t Then Exit For
                 ' Each word removes the rows that lack it, so only rows containing every input
                 ' word remain.
                 If InStr(1, Me.DataGridView1.Item(1, j).Value.ToString, jiaoyangcishu(i)) > 0 Then r += 1
@@ -396,7 +396,7 @@ N:
             Next
         Next
 N:
-        GroupBox2.Text = "筛选后共有" & Me.DataGridView1.RowCount - 1 & "个关键词"
+        GroupBox2.Text = "筛选后共有" & Me.DataGridView1.RowCount & "个关键词"
     End Sub
 
 

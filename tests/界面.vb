@@ -50,8 +50,12 @@ Public MustInherit Class 界面
                     消息.Add(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))
                     form.Close()
                 Case "DialogForm"
+                    ' A file dialog has plain ComboBoxes, the second taking the name; a folder
+                    ' dialog is confirmed with the folder it was given.
                     Dim boxes = 全部(form).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
-                    If files.Count = 0 Then
+                    If boxes.Count < 2 Then
+                        CType(全部(form).First(Function(c) TypeOf c Is Button AndAlso c.Text = "OK"), Button).PerformClick()
+                    ElseIf files.Count = 0 Then
                         form.Close()
                     Else
                         boxes(1).Text = files.Dequeue()
@@ -84,6 +88,15 @@ Public MustInherit Class 界面
         If IO.Directory.Exists(file) Then IO.Directory.Delete(file, True) Else IO.File.Delete(file)
         Return file
     End Function
+
+    ''' <summary>Pumps messages until the condition holds, for at most the given seconds.</summary>
+    Protected Shared Sub 等待(condition As Func(Of Boolean), Optional seconds As Integer = 20)
+        Dim deadline = Now.AddSeconds(seconds)
+        Do Until condition() OrElse Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
 
     Private Shared Function 全部(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(全部(c)))

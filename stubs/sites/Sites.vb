@@ -33,7 +33,7 @@ Module Sites
             Dim body = ""
             If request.HasEntityBody Then body = New StreamReader(request.InputStream, Encoding.UTF8).ReadToEnd()
             Dim type = "application/json; charset=utf-8"
-            Dim page = Route(request.Url, HttpUtility.ParseQueryString(request.Url.Query, Encoding.UTF8), HttpUtility.ParseQueryString(body, Encoding.UTF8), type)
+            Dim page = Route(context, HttpUtility.ParseQueryString(request.Url.Query, Encoding.UTF8), HttpUtility.ParseQueryString(body, Encoding.UTF8), type)
             If page Is Nothing Then
                 response.StatusCode = 404
                 page = "not found"
@@ -50,8 +50,9 @@ Module Sites
     End Sub
 
     ''' <summary>Answers one request: its address and query, its form body; sets the content type.</summary>
-    Private Function Route(url As Uri, query As Specialized.NameValueCollection, form As Specialized.NameValueCollection, ByRef type As String) As Object
+    Private Function Route(context As HttpListenerContext, query As Specialized.NameValueCollection, form As Specialized.NameValueCollection, ByRef type As String) As Object
         Dim data = JObject.Parse(File.ReadAllText(dataFile, Encoding.UTF8))
+        Dim url = context.Request.Url
         Dim path = url.AbsolutePath
         Select Case url.Host
             Case "completion.amazon.cn"
@@ -101,6 +102,97 @@ Module Sites
                     entries.Add(New JObject From {{"queries", queries}, {"cell_type", 38}})
                     Return New JObject From {{"data", entries}}.ToString(Formatting.None)
                 End If
+            Case "suggest.taobao.com"
+                ' /sug: the suggestions with their counts, the typed part in bold; JSONP when a callback is named.
+                Dim q = query("q")
+                Dim result As New JArray(Suggest(data, q).Select(Function(w) New JArray(Replace(w, q, "<b>" & q & "</b>"), Count(data, w).ToString())).ToArray())
+                Dim json = New JObject From {{"result", result}}.ToString(Formatting.None)
+                Return If(query("callback") = "", json, query("callback") & "(" & json & ")")
+            Case "s.taobao.com"
+                ' /search: a page of 44 items from offset s, with the pager, the related searches and
+                ' the items as the page's g_page_config script holds them.
+                type = "text/html; charset=utf-8"
+                Dim q = query("q")
+                Dim found = Sorted(Search(data, q).Where(Function(i) query("loc") = "" OrElse i("loc").ToString().Contains(query("loc"))), query("sort")).ToList()
+                Dim offset = CInt(If(query("s"), "0"))
+                Dim auctions = found.Skip(offset).Take(44).Select(Function(i) New JObject From {
+                    {"nid", i("id")}, {"category", i("category")}, {"raw_title", i("title")}, {"title", Highlight(i("title").ToString(), q)},
+                    {"detail_url", "//item.taobao.com/item.htm?id=" & i("id").ToString()}, {"view_price", i("price")}, {"view_fee", i("fee")},
+                    {"item_loc", i("loc")}, {"reserve_price", i("reserve")}, {"view_sales", i("sales").ToString() & "人付款"},
+                    {"comment_count", i("comments").ToString()}, {"nick", i("shop")},
+                    {"shopcard", New JObject From {{"sellerCredit", i("credit")}, {"isTmall", i("tmall")}}}})
+                Dim config As New JObject From {
+                    {"pageName", "mainsrp"},
+                    {"mods", New JObject From {
+                        {"pager", New JObject From {{"data", New JObject From {{"pageSize", 44}, {"currentPage", offset \ 44 + 1}, {"totalCount", found.Count}}}}},
+                        {"itemlist", New JObject From {{"data", New JObject From {{"auctions", New JArray(auctions.ToArray())}}}}}}},
+                    {"mainInfo", New JObject From {{"traceInfo", New JObject From {{"traceData", New JObject From {{"rsKeywords", New JArray(Related(data, q).Take(10).ToArray())}}}}}}}}
+                Return Script(q & "_淘宝搜索", config)
+            Case "s.m.taobao.com"
+                ' /search: the mobile list, 20 items a page.
+                Dim found = Sorted(Search(data, query("q")), If(query("sort") = "_sale", "sale-desc", ""))
+                Dim list = found.Skip((CInt(query("page")) - 1) * 20).Take(20).Select(Function(i) New JObject From {
+                    {"nick", i("shop")}, {"item_id", i("id")}, {"itemNumId", i("id")}, {"title", i("title")}, {"originalPrice", i("reserve")},
+                    {"price", i("price")}, {"sellerLoc", i("loc")}, {"freight", i("fee")}, {"sold", i("sales").ToString()},
+                    {"commentCount", i("comments").ToString()}, {"isB2c", If(CBool(i("tmall")), "1", "0")}, {"isP4p", If(CBool(i("p4p")), "true", "false")},
+                    {"img2", "//img.alicdn.com/bao/uploaded/" & i("id").ToString() & ".jpg"}})
+                Return New JObject From {{"listItem", New JArray(list.ToArray())}}.ToString(Formatting.None)
+            Case "img.alicdn.com"
+                ' Item pictures: a blank placeholder.
+                type = "image/jpeg"
+                Using picture As New Drawing.Bitmap(60, 60), stream As New MemoryStream()
+                    Drawing.Graphics.FromImage(picture).Clear(Drawing.Color.White)
+                    picture.Save(stream, Drawing.Imaging.ImageFormat.Jpeg)
+                    Return stream.ToArray()
+                End Using
+            Case "top.taobao.com"
+                ' The ranking lists (focus: up or hot), 20 words a page from offset s; the last s counts.
+                ' The home page leads to today's rising list.
+                If path = "/" Then
+                    context.Response.Redirect("http://top.taobao.com/index.php?rank=focus&type=up")
+                    Return ""
+                End If
+                If path <> "/index.php" Then Return Nothing
+                type = "text/html; charset=utf-8"
+                Dim words = data("keywords").Select(Function(k) k("word").ToString())
+                words = If(query("type") = "hot", words.OrderByDescending(Function(w) Count(data, w)), words.OrderByDescending(Function(w) Rise(data, w)))
+                Dim offset = CInt(If(query.GetValues("s")?.Last(), "0"))
+                Dim list = words.Skip(offset).Take(20).Select(Function(w, n) New JObject From {
+                    {"col1", New JObject From {{"text", (offset + n + 1).ToString()}}}, {"col2", New JObject From {{"text", w}}},
+                    {"col3", New JObject From {{"text", Rise(data, w).ToString("0.0")}}}, {"col4", New JObject From {{"num", Count(data, w) \ 100}}},
+                    {"col5", New JObject From {{"text", (w.Length * 3 Mod 11).ToString()}}}, {"col6", New JObject From {{"text", (Count(data, w) \ 10).ToString()}}}})
+                Dim titles As New JObject
+                For Each title In {"排名", "关键词", "升降幅度", "关注指数", "升降位次", "搜索指数"}
+                    titles.Add("col" & (titles.Count + 1), New JObject From {{"text", title}})
+                Next
+                Return Script(If(query("type") = "hot", "一周热门榜", "今日上升榜") & "_淘宝排行榜",
+                              New JObject From {{"mods", New JObject From {{"wbang", New JObject From {{"data", New JObject From {{"titleRow", titles}, {"list", New JArray(list.ToArray())}}}}}}}})
+            Case "acs.m.taobao.com"
+                ' The item detail API: title and price of the item the data names, as JSONP.
+                Dim id = JObject.Parse(query("data"))("itemNumId").ToString()
+                Dim item = Items(data).First(Function(i) i("id").ToString() = id)
+                Dim price = New JObject From {{"price", New JObject From {{"price", New JObject From {{"priceText", item("price")}}}}}}.ToString(Formatting.None)
+                Return query("callback") & "(" & New JObject From {{"api", "mtop.taobao.detail.getdetail"},
+                    {"data", New JObject From {{"item", New JObject From {{"itemId", id}, {"title", item("title")}}}, {"apiStack", New JArray(New JObject From {{"name", "esi"}, {"value", price}})}}}}.ToString(Formatting.None) & ")"
+            Case "subway.simba.taobao.com"
+                ' The ad console: its page signs in (a session cookie); the reports need that cookie.
+                Select Case path
+                    Case "/"
+                        type = "text/html; charset=utf-8"
+                        context.Response.AppendCookie(New Cookie("_tb_token_", "ses" & Count(data, "").ToString(), "/"))
+                        Return "<html><head><title>淘宝/天猫直通车</title></head><body><div id=""bp-header"">直通车 已登录</div></body></html>"
+                    Case "/bpenv/getLoginUserInfo.htm"
+                        Return New JObject From {{"result", New JObject From {{"nickName", "卖家"}, {"token", "tk" & Count(data, "").ToString()}}}}.ToString(Formatting.None)
+                    Case "/report/getNetworkPerspective.htm"
+                        If Not If(context.Request.Headers("Cookie"), "").Contains("_tb_token_=") Then Return New JObject From {{"code", "401"}, {"msg", "请重新登录"}}.ToString(Formatting.None)
+                        Dim q = query("bidwordstr")
+                        Dim days = (CDate(query("endDate")) - CDate(query("startDate"))).Days + 1
+                        Dim found = Search(data, q).ToList()
+                        If Count(data, q) = 0 Then Return New JObject From {{"result", New JArray()}}.ToString(Formatting.None)
+                        Return New JObject From {{"result", New JArray(New JObject From {
+                            {"impression", Count(data, q) * days \ 30}, {"ctr", 100 + Count(data, q) \ 1000 Mod 400}, {"cvr", 50 + Count(data, q) \ 100 Mod 300},
+                            {"avgPrice", If(found.Count = 0, 0, CInt(found.Average(Function(i) CDbl(i("price"))) * 2))}, {"competition", found.Count}})}}.ToString(Formatting.None)
+                End Select
             Case "club.jd.com"
                 Dim reviews = data("reviews").Where(Function(r) r("item").ToString() = query("productId")).ToList()
                 Dim size = CInt(query("pageSize"))
@@ -156,6 +248,28 @@ Module Sites
 
     Private Function Items(data As JObject) As IEnumerable(Of JToken)
         Return data("items")
+    End Function
+
+    ''' <summary>A page whose script holds g_page_config as the search and ranking pages do.</summary>
+    Private Function Script(title As String, config As JObject) As String
+        Return "<html><head><title>" & title & "</title></head><body><script>" & vbLf & "g_page_config = " & config.ToString(Formatting.None) & vbLf & ";     g_srp_loadCss();" & vbLf & "</script></body></html>"
+    End Function
+
+    ''' <summary>Most sold (sale-desc) or most reviewed (renqi-desc) first; else the data's order.</summary>
+    Private Function Sorted(found As IEnumerable(Of JToken), sort As String) As IEnumerable(Of JToken)
+        If sort = "sale-desc" Then Return found.OrderByDescending(Function(i) CInt(i("sales")))
+        If sort = "renqi-desc" Then Return found.OrderByDescending(Function(i) CInt(i("comments")))
+        Return found
+    End Function
+
+    ''' <summary>The title with each run of searched characters marked as the search page marks it.</summary>
+    Private Function Highlight(title As String, q As String) As String
+        Return Text.RegularExpressions.Regex.Replace(title, "[" & Text.RegularExpressions.Regex.Escape(If(q, "")) & "]+", "<span class=H>$0</span>")
+    End Function
+
+    ''' <summary>Today's rise of a word's searches, in percent.</summary>
+    Private Function Rise(data As JObject, word As String) As Double
+        Return (Count(data, word) \ 1000 Mod 37) + 0.5
     End Function
 
     ''' <summary>The items whose title holds every character of the searched words.</summary>
