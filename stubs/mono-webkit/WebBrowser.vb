@@ -84,9 +84,10 @@ Namespace Mono.WebKit
                     Case "get_Document/0" : result = If(page Is Nothing, Nothing, page.GetTransparentProxy())
                     Case "Go/1"
                         If TypeOf c.Args(0) IsNot String Then Return Unknown(c)
-                        Go(c.Args(0))
+                        Go(c.Args(0), True)
                     Case "Reload/1"
-                        If page IsNot Nothing Then Go(page.Url)
+                        ' As Internet Explorer does, a refresh reloads the page without load events.
+                        If page IsNot Nothing Then Go(page.Url, False)
                     ' Called by Mono's WebBrowser control; nothing is drawn, so these do nothing.
                     Case "Shutdown/0", "FocusIn/1", "FocusOut/0", "Activate/0", "Deactivate/0", "Resize/2"
                     Case "Render/1"
@@ -104,7 +105,7 @@ Namespace Mono.WebKit
             Return New ReturnMessage(New NotImplementedException(c.MethodName), c)
         End Function
 
-        Private Sub Go(url As String)
+        Private Sub Go(url As String, events As Boolean)
             Dim context = If(SynchronizationContext.Current, New SynchronizationContext())
             Dim address = New Uri(url)
             Dim request = CType(WebRequest.Create(If(address.Scheme = "https", "http" & url.Substring(5), url)), HttpWebRequest)
@@ -126,7 +127,7 @@ Namespace Mono.WebKit
                 page = New Page(text, final.Uri.ToString(), cookies.GetCookieHeader(response.ResponseUri))
             End Using
             Dim loaded = page.Url
-            context.Post(Sub()
+            If events Then context.Post(Sub()
                              Raise("LoadStarted", New LoadStartedEventArgs(loaded, ""))
                              Raise("LoadCommited", New LoadCommitedEventArgs(loaded))
                              Raise("LoadFinished", New LoadFinishedEventArgs(loaded))

@@ -54,6 +54,7 @@ Module Sites
         Dim data = JObject.Parse(File.ReadAllText(dataFile, Encoding.UTF8))
         Dim url = context.Request.Url
         Dim path = url.AbsolutePath
+        If url.Host Like "c#*.shengejing.com" Then Return Shengejing(data, path, query, type)
         Select Case url.Host
             Case "completion.amazon.cn"
                 Dim q = query("q")
@@ -193,6 +194,58 @@ Module Sites
                             {"impression", Count(data, q) * days \ 30}, {"ctr", 100 + Count(data, q) \ 1000 Mod 400}, {"cvr", 50 + Count(data, q) \ 100 Mod 300},
                             {"avgPrice", If(found.Count = 0, 0, CInt(found.Average(Function(i) CDbl(i("price"))) * 2))}, {"competition", found.Count}})}}.ToString(Formatting.None)
                 End Select
+            Case "login.taobao.com"
+                ' The sign-in answers signed in: a session cookie, then on to the page asked for.
+                context.Response.AppendCookie(New Cookie("cookie2", "ses" & Count(data, "").ToString(), "/", ".taobao.com"))
+                context.Response.Redirect(If(query("redirectURL"), "http://i.taobao.com/my_taobao.htm"))
+                Return ""
+            Case "i.taobao.com"
+                type = "text/html; charset=utf-8"
+                Return "<html><head><title>我的淘宝</title></head><body><div class=""s-name"">卖家 已登录</div></body></html>"
+            Case "item.taobao.com"
+                ' An item page, naming its seller as the review list needs it.
+                type = "text/html; charset=utf-8"
+                Dim item = Items(data).FirstOrDefault(Function(i) i("id").ToString() = query("id"))
+                If item Is Nothing Then Return Nothing
+                Return "<html><head><title>" & item("title").ToString() & "-淘宝网</title></head><body><script>var g_config = {itemId:'" & item("id").ToString() & "', sellerId:'" & item("sellerId").ToString() & "', shopName:'" & item("shop").ToString() & "'};</script><h3>" & item("title").ToString() & "</h3><em>" & item("price").ToString() & "</em></body></html>"
+            Case "login.1688.com"
+                ' The 1688 sign-in answers signed in: the workbench's page.
+                type = "text/html; charset=utf-8"
+                Return "<html><head><title>阿里巴巴1688工作台</title></head><body><div id=""workJsContent"">工作台</div></body></html>"
+            Case "sycm.taobao.com"
+                ' 生意参谋: the home page answers signed in with the session's token and the shop's
+                ' data tables; logout.htm leaves it signed out, with an empty token.
+                type = "text/html; charset=utf-8"
+                Dim shop = "韩都衣舍旗舰店"
+                If path = "/logout.htm" Then
+                    context.Response.AppendCookie(New Cookie("sycm_token", "", "/") With {.Expired = True})
+                    Return "<html><head><title>生意参谋</title></head><body><script>var cfg='Token=;';</script><a href='https://login.taobao.com/member/login.jhtml'>请登录</a></body></html>"
+                End If
+                If path <> "/" Then Return Nothing
+                Dim token = "t" & Items(data).Where(Function(i) i("shop").ToString() = shop).Sum(Function(i) CLng(i("sales"))).ToString()
+                context.Response.AppendCookie(New Cookie("sycm_token", token, "/"))
+                Dim day = Format(Today.AddDays(-1), "yyyy-MM-dd")
+                Dim top = Items(data).Where(Function(i) i("shop").ToString() = shop).OrderByDescending(Function(i) CInt(i("sales"))).Take(2).ToList()
+                Dim html As New StringBuilder("<html><head><title>生意参谋-" & shop & "</title></head><body><script>var cfg='Token=" & token & ";';</script><div class='shop'>" & shop & "</div>")
+                html.Append("<table id='flow'>")
+                For Each i In top
+                    For Each source In {"手淘搜索", "直通车", "淘内免费其他"}
+                        Dim visitors = CInt(i("sales")) \ (source.Length + 1)
+                        html.Append("<tr><td>" & i("title").ToString() & "</td><td>" & day & "</td><td>无线</td><td>" & source & "</td><td>" & visitors & "</td><td>" & Format(visitors / CInt(i("sales")), "0.00%") & "</td><td>" & visitors * 3 & "</td><td>" & Format(visitors / CInt(i("sales")), "0.00%") & "</td></tr>")
+                    Next
+                Next
+                html.Append("</table><table id='keyword'>")
+                For Each i In top
+                    For Each word In Related(data, i("title").ToString()).Take(3)
+                        html.Append("<tr><td>" & i("title").ToString() & "</td><td>" & day & "</td><td>无线</td><td>" & word & "</td><td>" & Count(data, word) \ 1000 & "</td><td>" & Count(data, word) \ 20000 & "</td></tr>")
+                    Next
+                Next
+                html.Append("</table><table id='hours'><tr><th>时段</th><th>访客数</th><th>支付金额</th></tr>")
+                For slot = 0 To 23 Step 6
+                    Dim visitors = top.Sum(Function(i) CInt(i("sales"))) * (slot + 6) \ 144
+                    html.Append("<tr><td>" & slot & ":00</td><td>" & visitors & "</td><td>" & Format(visitors * CDbl(top(0)("price")) / 20, "0.00") & "</td></tr>")
+                Next
+                Return html.Append("</table></body></html>").ToString()
             Case "club.jd.com"
                 Dim reviews = data("reviews").Where(Function(r) r("item").ToString() = query("productId")).ToList()
                 Dim size = CInt(query("pageSize"))
@@ -270,6 +323,87 @@ Module Sites
     ''' <summary>Today's rise of a word's searches, in percent.</summary>
     Private Function Rise(data As JObject, word As String) As Double
         Return (Count(data, word) \ 1000 Mod 37) + 0.5
+    End Function
+
+    ''' <summary>
+    ''' 生e经 (cN.shengejing.com/index.php): the signed-in home, a group's categories (func=2), a
+    ''' category's sub-industry options (func=3), and per month the data tables of a category
+    ''' (subfunc=submarket, prop, brand, topshop, topbb), its property list when prop is empty.
+    ''' </summary>
+    Private Function Shengejing(data As JObject, path As String, query As Specialized.NameValueCollection, ByRef type As String) As Object
+        type = "text/html; charset=utf-8"
+        If path <> "/index.php" Then Return Nothing
+        Dim html As New StringBuilder("<html><head><title>生e经</title></head><body>")
+        If query("tab") Is Nothing Then Return html.Append("<a href='index.php?tab=3'>行业分析</a> 已登录</body></html>").ToString()
+        If query("func") = "2" Then
+            For Each c In data("categories").Where(Function(k) k("gid").ToString() = query("gid"))
+                html.Append("<a class='subcate' href='index.php?tab=3&func=3&gid=" & query("gid") & "&cid=" & c("id").ToString() & "&cate=" & HttpUtility.UrlEncode(c("name").ToString()) & "'>" & c("name").ToString() & "</a> ")
+            Next
+            Return html.Append("</body></html>").ToString()
+        End If
+        If query("subfunc") Is Nothing Then
+            html.Append("<select name='subcid'><option value='' >所有子行业</option>")
+            For Each s In data("categories").Where(Function(k) k("id").ToString() = query("cid")).SelectMany(Function(k) k("subs"))
+                html.Append("<option value=" & s("id").ToString() & " >" & s("name").ToString() & "</option>")
+                For Each s2 In s("subs")
+                    html.Append("<option value=" & s2("id").ToString() & " >&nbsp;|--" & s2("name").ToString() & "</option>")
+                Next
+            Next
+            Return html.Append("</select><span>所有品牌</span><select name='brand'><option value=''>全部</option></select></body></html>").ToString()
+        End If
+        ' The category asked for, its items, and the month's weight on their sales.
+        Dim id = If(query("subcid") <> "", query("subcid"), query("cid"))
+        Dim found = Category(data, id)
+        Dim month = CInt(query("year")) * 12 + CInt(query("month"))
+        Dim weight = 1 + (month Mod 5) / 10
+        Dim cell = "<td style='padding-top:5px;padding-bottom:5px;padding-left:5px;'>"
+        Dim groups As IEnumerable(Of KeyValuePair(Of String, List(Of JToken)))
+        Select Case query("subfunc")
+            Case "submarket"
+                Dim children = If(found.Node("subs")?.Any(), found.Node("subs").Select(Function(s) CType(s, JToken)), {found.Node})
+                groups = children.Select(Function(s) New KeyValuePair(Of String, List(Of JToken))(s("name").ToString(), Category(data, s("id").ToString()).Items))
+            Case "prop"
+                Dim prop = HttpUtility.UrlDecode(HttpUtility.UrlDecode(query("prop")))
+                If prop = "" Then Return html.Append("<table><tr><td>属性</td><td><a href='#p'>尺码</a> | <a href='#p'>发货地</a> | </td></tr></table></body></html>").ToString()
+                groups = found.Items.SelectMany(Function(i) If(prop = "尺码", Split(i("props").ToString()), {Split(i("loc").ToString())(0)}).Select(Function(v) New With {v, i})).
+                    GroupBy(Function(x) x.v).Select(Function(g) New KeyValuePair(Of String, List(Of JToken))(g.Key, g.Select(Function(x) x.i).ToList()))
+            Case "brand", "topshop"
+                groups = found.Items.GroupBy(Function(i) i("shop").ToString()).Select(Function(g) New KeyValuePair(Of String, List(Of JToken))(g.Key, g.ToList()))
+            Case "topbb"
+                html.Append("<table>")
+                For Each i In found.Items.OrderByDescending(Function(x) CInt(x("sales"))).Take(20)
+                    html.Append("<tr>" & cell & "<img src='//img.alicdn.com/bao/uploaded/" & i("id").ToString() & ".jpg'></td>" & cell & "<a href='//item.taobao.com/item.htm?id=" & i("id").ToString() & "'>" & i("title").ToString() & "</a></td>" &
+                                cell & i("price").ToString() & "</td>" & cell & CInt(CInt(i("sales")) * weight) & "</td>" & cell & i("shop").ToString() & "</td>" & cell & i("cfav").ToString() & "</td>" & cell & i("comments").ToString() & "</td></tr>")
+                Next
+                Return html.Append("</table></body></html>").ToString()
+            Case Else
+                Return Nothing
+        End Select
+        html.Append("<table>")
+        For Each g In groups.OrderByDescending(Function(x) x.Value.Sum(Function(i) CInt(i("sales"))))
+            Dim sales = CInt(g.Value.Sum(Function(i) CInt(i("sales"))) * weight)
+            If query("subfunc") = "topshop" Then
+                html.Append("<tr>" & cell & "<a href='//store.taobao.com/shop/view_shop.htm?nick=" & HttpUtility.UrlEncode(g.Key) & "'>" & g.Key & "</a></td>" & cell & sales & "</td>" & cell & g.Value.Count & "</td>" & cell & g.Key & "</td>" & cell & g.Value(0)("credit").ToString() & "</td>" & cell & If(CBool(g.Value(0)("tmall")), "天猫", "淘宝") & "</td></tr>")
+            Else
+                html.Append("<tr>" & cell & g.Key & "</td>" & cell & sales & "</td>" & cell & CInt(g.Value.Sum(Function(i) CInt(i("sales")) * CDbl(i("price"))) * weight / 100) & "</td>" & cell & g.Value.Count & "</td></tr>")
+            End If
+        Next
+        Return html.Append("</table></body></html>").ToString()
+    End Function
+
+    ''' <summary>A 生e经 category by id (a group's category, a sub-industry or one below) and its items.</summary>
+    Private Function Category(data As JObject, id As String) As (Node As JToken, Items As List(Of JToken))
+        For Each c In data("categories")
+            Dim subs = c("subs").Select(Function(s) s("id").ToString()).ToList()
+            If c("id").ToString() = id Then Return (c, Items(data).Where(Function(i) subs.Contains(i("category").ToString())).ToList())
+            For Each s In c("subs")
+                If s("id").ToString() = id Then Return (s, Items(data).Where(Function(i) i("category").ToString() = id).ToList())
+                For Each s2 In s("subs").Where(Function(x) x("id").ToString() = id)
+                    Return (s2, Items(data).Where(Function(i) i("category").ToString() = s("id").ToString() AndAlso i("title").ToString().Contains(s2("word").ToString())).ToList())
+                Next
+            Next
+        Next
+        Return (New JObject From {{"name", id}}, New List(Of JToken))
     End Function
 
     ''' <summary>The items whose title holds every character of the searched words.</summary>
