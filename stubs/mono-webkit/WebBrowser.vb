@@ -2,9 +2,9 @@
 ' MONO_BROWSER_ENGINE=webkit (assembly mono-webkit, class Mono.WebKit.WebBrowser); Debian has no
 ' engine, so pages never load. It renders nothing. Navigation.Go fetches the page over HTTP,
 ' through the proxy that http_proxy names (https is sent as plain http), and raises LoadStarted,
-' LoadCommited and LoadFinished from the message loop. The document gives the page's text, title,
-' address and the cookies received; cookies are kept for the whole program, as a browser does.
-' Members that Mono's WebBrowser never calls throw NotImplementedException.
+' LoadCommited and LoadFinished from the message loop a moment later. The document gives the
+' page's text, title, address and the cookies received; cookies are kept for the whole program,
+' as a browser does. Members that Mono's WebBrowser never calls throw NotImplementedException.
 Imports System.IO
 Imports System.Net
 Imports System.Runtime.CompilerServices
@@ -49,6 +49,7 @@ Namespace Mono.WebKit
         Private Shared ReadOnly cookies As New CookieContainer()
         Private ReadOnly handlers As New Dictionary(Of String, [Delegate])
         Private page As Page
+        Private delay As Threading.Timer
 
         Public Sub New()
             MyBase.New(GetType(WebBrowser))
@@ -127,11 +128,13 @@ Namespace Mono.WebKit
                 page = New Page(text, final.Uri.ToString(), cookies.GetCookieHeader(response.ResponseUri))
             End Using
             Dim loaded = page.Url
-            If events Then context.Post(Sub()
-                             Raise("LoadStarted", New LoadStartedEventArgs(loaded, ""))
-                             Raise("LoadCommited", New LoadCommitedEventArgs(loaded))
-                             Raise("LoadFinished", New LoadFinishedEventArgs(loaded))
-                         End Sub, Nothing)
+            ' A real page takes a while, so the events come a moment later, as the caller's
+            ' message loop runs on.
+            If events Then delay = New Threading.Timer(Sub() context.Post(Sub()
+                                                                  Raise("LoadStarted", New LoadStartedEventArgs(loaded, ""))
+                                                                  Raise("LoadCommited", New LoadCommitedEventArgs(loaded))
+                                                                  Raise("LoadFinished", New LoadFinishedEventArgs(loaded))
+                                                              End Sub, Nothing), Nothing, 50, Timeout.Infinite)
         End Sub
 
         Private Sub Raise(name As String, e As EventArgs)
