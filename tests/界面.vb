@@ -90,7 +90,7 @@ Public MustInherit Class 界面
     End Function
 
     ''' <summary>Pumps messages until the condition holds, for at most the given seconds.</summary>
-    Protected Shared Sub 等待(condition As Func(Of Boolean), Optional seconds As Integer = 20)
+    Protected Shared Sub 等待(condition As Func(Of Boolean), Optional seconds As Double = 20)
         Dim deadline = Now.AddSeconds(seconds)
         Do Until condition() OrElse Now > deadline
             Application.DoEvents()
@@ -102,8 +102,13 @@ Public MustInherit Class 界面
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(全部(c)))
     End Function
 
+    ''' <summary>
+    ''' Lets pages still loading finish, so their handlers don't reach the next test's forms, then
+    ''' closes every form.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()
+        等待(Function() False, 0.3)
         For Each form In Application.OpenForms.Cast(Of Form).ToList()
             form.Close()
         Next
