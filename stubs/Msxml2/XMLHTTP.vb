@@ -38,6 +38,8 @@ Namespace Msxml2
             Dim request = CType(WebRequest.Create(Replace(url, "https://", "http://", 1, 1, CompareMethod.Text)), HttpWebRequest)
             request.Method = method
             request.Timeout = timeout
+            ' A fresh connection each time: a pooled one the proxy has since closed would fail.
+            request.KeepAlive = False
             Dim proxy = Environment.GetEnvironmentVariable("http_proxy")
             If proxy <> "" Then request.Proxy = New WebProxy(proxy)
             For Each header In headers

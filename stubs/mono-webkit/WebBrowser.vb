@@ -113,6 +113,7 @@ Namespace Mono.WebKit
             Dim proxy = Environment.GetEnvironmentVariable("http_proxy")
             If proxy <> "" Then request.Proxy = New WebProxy(proxy)
             request.CookieContainer = cookies
+            request.KeepAlive = False
             Dim response As HttpWebResponse
             Try
                 response = request.GetResponse()
