@@ -1,5 +1,3 @@
-Imports System.Text.RegularExpressions
-
 Public Class 生意参谋登陆2
     ''' <summary>
     ''' Copies the tables of the 生意参谋 page into 生意参谋数据拷贝: traffic sources (table flow)
@@ -10,31 +8,39 @@ Public Class 生意参谋登陆2
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim webSource = WebBrowser1.DocumentText
         If InStr(1, webSource, "<table") = 0 Then Exit Sub
-        With 生意参谋数据拷贝
-            For Each table As Match In Regex.Matches(webSource, "<table id='(\w+)'>(.*?)</table>", RegexOptions.Singleline)
-                Dim grid As DataGridView
-                Select Case table.Groups(1).Value
-                    Case "flow"
-                        grid = .DataGridView1
-                    Case "keyword"
-                        grid = .DataGridView2
-                    Case Else
-                        grid = .DataGridView3
-                        grid.Columns.Clear()
-                        For Each header As Match In Regex.Matches(table.Groups(2).Value, "<th>(.*?)</th>")
-                            grid.Columns.Add(CStr(grid.Columns.Count), header.Groups(1).Value)
-                        Next
-                End Select
-                For Each row As Match In Regex.Matches(table.Groups(2).Value, "<tr>((?:<td>.*?</td>)+)</tr>")
-                    grid.Rows.Add(Regex.Matches(row.Groups(1).Value, "<td>(.*?)</td>").Cast(Of Match).Select(Function(c) c.Groups(1).Value).ToArray())
+        Dim tables(), rows(), cells() As String
+        Dim grid As DataGridView
+        ' Piece 0 of each Split is the text before the first match, so the loops start at 1.
+        tables = Split(webSource, "<table id='")
+        For t = 1 To UBound(tables)
+            Select Case Mid(tables(t), 1, InStr(1, tables(t), "'") - 1)
+                Case "flow"
+                    grid = 生意参谋数据拷贝.DataGridView1
+                Case "keyword"
+                    grid = 生意参谋数据拷贝.DataGridView2
+                Case Else
+                    grid = 生意参谋数据拷贝.DataGridView3
+                    grid.Columns.Clear()
+                    cells = Split(tables(t), "<th>")
+                    For c = 1 To UBound(cells)
+                        grid.Columns.Add(CStr(c), Mid(cells(c), 1, InStr(1, cells(c), "<") - 1))
+                    Next
+            End Select
+            ' A data row starts "<tr><td>"; each cell's text runs to the next "<".
+            rows = Split(Mid(tables(t), 1, InStr(1, tables(t), "</table>")), "<tr><td>")
+            For r = 1 To UBound(rows)
+                cells = Split(rows(r), "<td>")
+                For c = 0 To UBound(cells)
+                    cells(c) = Mid(cells(c), 1, InStr(1, cells(c), "<") - 1)
                 Next
-                grid.Visible = True
+                grid.Rows.Add(cells)
             Next
-            .Button2.Visible = True
-            .Button3.Visible = True
-            .Button4.Visible = True
-            .Button5.Visible = True
-        End With
+            grid.Visible = True
+        Next
+        生意参谋数据拷贝.Button2.Visible = True
+        生意参谋数据拷贝.Button3.Visible = True
+        生意参谋数据拷贝.Button4.Visible = True
+        生意参谋数据拷贝.Button5.Visible = True
         Me.Hide()
     End Sub
 End Class

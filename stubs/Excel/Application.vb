@@ -87,7 +87,7 @@ Namespace Excel
                 Return New Range(excel, Me, row, column, row, column)
             End Get
             Set(value As Object)
-                Global.Excel.Range.Write(Sheet, row, column, If(TypeOf value Is Range, CType(value, Range).Value, value))
+                Global.Excel.Range.Write(Sheet, row, column, value)
             End Set
         End Property
 
@@ -129,13 +129,6 @@ Namespace Excel
         Public ReadOnly Property Columns As Counted
             Get
                 Return New Counted(Right - Left + 1)
-            End Get
-        End Property
-
-        ''' <summary>The value of the range's first cell.</summary>
-        Public ReadOnly Property Value As Object
-            Get
-                Return Read(sheet.Sheet, Top, Left)
             End Get
         End Property
 

@@ -263,7 +263,7 @@ Module Sites
                 type = "text/html; charset=utf-8"
                 Dim found = Search(data, query("SearchText"))
                 Select Case query("SortType")
-                    Case "total_tranpro_desc" : found = found.OrderByDescending(Function(i) CInt(i("sales")))
+                    Case "total_tranpro_desc" : found = Sorted(found, "sale-desc")
                     Case "create_desc" : found = found.OrderByDescending(Function(i) i("id").ToString())
                     Case "total_weight_score_desc" : found = found.OrderByDescending(Function(i) CInt(i("credit")))
                     Case "price_asc" : found = found.OrderBy(Function(i) CDbl(i("price")))
