@@ -70,6 +70,8 @@ Hello1:
         Dim html = Gethtml(url) '获取源码
         Dim check
         Dim l
+        ' Only the rows this seed adds are expanded at level 2.
+        Dim first As Integer = DataGridView1.RowCount
         check = InStr(1, html, "相关搜索")
 
         For i As Integer = 1 To 9
@@ -90,7 +92,7 @@ Hello1:
 
         ' The count is fixed before the loop, so rows added inside it are not expanded again.
         Dim num As Integer = DataGridView1.RowCount
-        For h As Integer = 0 To num - 1
+        For h As Integer = first To num - 1
             c_code = System.Web.HttpUtility.UrlEncode(DataGridView1.Item(1, h).Value.ToString, System.Text.Encoding.UTF8)
             url = "https://www.baidu.com/s?wd=" & c_code
             html = Gethtml(url)
@@ -118,12 +120,13 @@ Hello1:
         html = Replace(html, ");", "")
 
         Dim jsonObj As Json.Linq.JObject = CType(Json.JsonConvert.DeserializeObject(html), Json.Linq.JObject)
+        Dim first As Integer = DataGridView1.RowCount
         For i As Integer = 0 To jsonObj("s").Count - 1
             DataGridView1.Rows.Add(m, jsonObj("s")(i), "下拉词", 1)
         Next
 
         Dim num As Integer = DataGridView1.RowCount
-        For h As Integer = 0 To num - 1
+        For h As Integer = first To num - 1
             c_code = System.Web.HttpUtility.UrlEncode(DataGridView1.Item(1, h).Value.ToString, System.Text.Encoding.UTF8)
             url = "https://sp0.baidu.com/5a1Fazu8AA54nxGko9WTAnF6hhy/su?wd=" & c_code & "&json=1&p=3&cb="
             html = Gethtml(url) '获取源码
@@ -171,7 +174,7 @@ Hello1:
 
             Next j
         Next i
-        Dim fs = File.OpenWrite(filePath)
+        Dim fs = File.Create(filePath)
         workbook.Write(fs)
         MsgBox("导出成功")
 

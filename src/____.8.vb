@@ -316,7 +316,7 @@ Public Class 淘宝排名
             Next
         Next
 
-        f = System.IO.File.OpenWrite(PathSave)
+        f = System.IO.File.Create(PathSave)
         wb.Write(f)
         MsgBox("导出成功")
 

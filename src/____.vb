@@ -116,7 +116,7 @@ EndGet:
 
         Next
         Dim fileStream As Object
-        fileStream = File.OpenWrite(fn)
+        fileStream = File.Create(fn)
         workbook.Write(fileStream)
         MsgBox("导出成功")
 40:

@@ -137,7 +137,7 @@ Public Class 亚马逊挖词
 
             Next
         Next
-        Dim file = System.IO.File.OpenWrite(strFileName)
+        Dim file = System.IO.File.Create(strFileName)
         xlApp.Write(file)
         MsgBox("导出成功")
 100:

@@ -399,7 +399,7 @@ ending:
             Next
         Next
 
-        Dim stream = File.OpenWrite(savefilename)
+        Dim stream = File.Create(savefilename)
         wb.Write(stream)
         MsgBox("导出成功")
 ending:

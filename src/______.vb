@@ -156,8 +156,7 @@ Public Class 今日头条挖词
                 cell.SetCellValue(DataGridView1.Item(j, i).Value.ToString())
             Next
         Next
-        ' OpenWrite writes from the start of an existing file without truncating it.
-        Dim file As Object = System.IO.File.OpenWrite(pname)
+        Dim file As Object = System.IO.File.Create(pname)
         workbook.Write(file)
         MsgBox("导出成功")
 1:

@@ -116,7 +116,7 @@ L0:
             Next
         Next
 
-        Dim file As Object = System.IO.File.OpenWrite(SavePath)
+        Dim file As Object = System.IO.File.Create(SavePath)
         wb.Write(file)
 
         MsgBox("导出成功")

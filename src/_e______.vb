@@ -787,7 +787,7 @@ L0:     '网页加载成功后，返回网页htm，该htm网页为UTF-8编码
             Next
         Next
         'write to file
-        cell = File.OpenWrite(str)
+        cell = File.Create(str)
         excelbook.Write(cell)
         MsgBox("导出成功")
 

@@ -2,14 +2,15 @@ Public Class 生意参谋登陆2
     ''' <summary>
     ''' Copies the tables of the 生意参谋 page into 生意参谋数据拷贝: traffic sources (table flow)
     ''' into DataGridView1, keywords (table keyword) into DataGridView2, and any other table into
-    ''' DataGridView3, whose columns are that table's header row. Each grid is shown with its
-    ''' buttons, and this form hides.
+    ''' DataGridView3, whose columns are that table's header row. The set it filled is shown with
+    ''' its buttons and the other set, at the same place, is hidden; then this form hides.
     ''' </summary>
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim webSource = WebBrowser1.DocumentText
         If InStr(1, webSource, "<table") = 0 Then Exit Sub
         Dim tables(), rows(), cells() As String
         Dim grid As DataGridView
+        Dim other As Boolean = False
         ' Piece 0 of each Split is the text before the first match, so the loops start at 1.
         tables = Split(webSource, "<table id='")
         For t = 1 To UBound(tables)
@@ -20,6 +21,7 @@ Public Class 生意参谋登陆2
                     grid = 生意参谋数据拷贝.DataGridView2
                 Case Else
                     grid = 生意参谋数据拷贝.DataGridView3
+                    other = True
                     grid.Columns.Clear()
                     cells = Split(tables(t), "<th>")
                     For c = 1 To UBound(cells)
@@ -35,12 +37,16 @@ Public Class 生意参谋登陆2
                 Next
                 grid.Rows.Add(cells)
             Next
-            grid.Visible = True
         Next
-        生意参谋数据拷贝.Button2.Visible = True
-        生意参谋数据拷贝.Button3.Visible = True
-        生意参谋数据拷贝.Button4.Visible = True
-        生意参谋数据拷贝.Button5.Visible = True
+        With 生意参谋数据拷贝
+            .DataGridView1.Visible = Not other
+            .DataGridView2.Visible = Not other
+            .Button2.Visible = Not other
+            .Button3.Visible = Not other
+            .DataGridView3.Visible = other
+            .Button4.Visible = other
+            .Button5.Visible = other
+        End With
         Me.Hide()
     End Sub
 End Class

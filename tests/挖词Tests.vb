@@ -5,7 +5,8 @@ Public Class 挖词Tests
     <Fact>
     Sub 亚马逊挖词挖掘导出筛选过滤清除()
         Dim form = 打开("亚马逊挖词")
-        控件(form, "TextBox1").Text = "连衣裙" & vbCrLf & "保温杯"
+        ' Typed with the Enter key between the seeds.
+        键入(控件(form, "TextBox1"), "连衣裙" & vbCr & "保温杯")
         点击(form, "Button1")
         Dim rows = 表格(form)
         Assert.Contains("连衣裙|雪纺连衣裙|下拉词|1", rows)
@@ -61,7 +62,7 @@ Public Class 挖词Tests
         Assert.Contains("手机壳|手机壳苹果|下拉词|1", rows)
         Assert.Contains("手机壳苹果|手机壳苹果13|下拉词|2", rows)
         Assert.Contains("手机壳|透明手机壳|相关词|1", rows)
-        Assert.Contains("手机壳苹果|手机壳|相关词|2", rows)
+        Assert.Equal(rows.Count, rows.Distinct().Count())
         Assert.Contains("保温杯|保温杯女|下拉词|1", rows)
         Assert.Contains("保温杯|儿童保温杯|相关词|1", rows)
         Assert.True(控件(form, "Button3").Enabled)

@@ -48,7 +48,9 @@ Public MustInherit Class 界面
             Select Case form.GetType().Name
                 Case "MessageBoxForm"
                     消息.Add(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))
-                    form.Close()
+                    ' OK answers the file dialog's question whether to save over a file.
+                    Dim ok = 全部(form).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")
+                    If ok Is Nothing Then form.Close() Else ok.PerformClick()
                 Case "DialogForm"
                     ' A file dialog has plain ComboBoxes, the second taking the name; a folder
                     ' dialog is confirmed with the folder it was given.
@@ -59,10 +61,23 @@ Public MustInherit Class 界面
                         form.Close()
                     Else
                         boxes(1).Text = files.Dequeue()
-                        CType(全部(form).First(Function(c) TypeOf c Is Button AndAlso {"&Save", "&Open", "Save", "Open"}.Contains(c.Text)), Button).PerformClick()
+                        ' Clicked after this tick, so that a question it raises gets its own ticks.
+                        Dim button = CType(全部(form).First(Function(c) TypeOf c Is Button AndAlso {"&Save", "&Open", "Save", "Open"}.Contains(c.Text)), Button)
+                        form.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
                     End If
             End Select
         Next
+    End Sub
+
+    ''' <summary>Types the text into a box as the keyboard does under Mono: a WM_CHAR a character, through the message loop.</summary>
+    Protected Shared Sub 键入(box As Control, text As String)
+        Dim xplat = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post = xplat.GetMethod("PostMessage", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        For Each c In text
+            post.Invoke(Nothing, {box.Handle, [Enum].ToObject(msg, &H102), New IntPtr(AscW(c)), IntPtr.Zero})
+        Next
+        Application.DoEvents()
     End Sub
 
     ''' <summary>The grid's rows, each as its cells' texts joined by |.</summary>

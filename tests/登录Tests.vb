@@ -105,8 +105,11 @@ Public Class 登录Tests
         Dim form = 打开("生意参谋数据拷贝")
         Assert.False(控件(form, "DataGridView1").Visible)
         点击(form, "Button1")
-        等待(Function() 控件(form, "DataGridView3").Visible)
+        等待(Function() 控件(form, "DataGridView1").Visible)
         Assert.False(窗体("生意参谋登陆2").Visible)
+        ' The two sets lie at the same place, so only the one just copied shows.
+        Dim shown = Function() String.Concat({"DataGridView1", "DataGridView2", "Button2", "Button3", "DataGridView3", "Button4", "Button5"}.Select(Function(c) If(控件(form, c).Visible, 1, 0)))
+        Assert.Equal("1111000", shown())
         Dim day = Format(Today.AddDays(-1), "yyyy-MM-dd")
         Dim flow = 表格(form, "DataGridView1")
         Assert.Equal(6, flow.Count)
@@ -114,9 +117,6 @@ Public Class 登录Tests
         Dim keywords = 表格(form, "DataGridView2")
         Assert.Equal(6, keywords.Count)
         Assert.StartsWith("新款显瘦连衣裙长款|" & day & "|无线|", keywords(0))
-        Assert.Equal("时段|访客数|支付金额", Join(CType(控件(form, "DataGridView3"), DataGridView).Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray(), "|"))
-        Assert.Equal(4, 表格(form, "DataGridView3").Count)
-        Assert.True({"Button2", "Button3", "Button4", "Button5"}.All(Function(b) 控件(form, b).Visible))
 
         Dim file = 临时文件("生意参谋.xlsx")
         点击(form, "Button2", file)
@@ -126,13 +126,19 @@ Public Class 登录Tests
             Assert.Equal("引流关键词", book.GetSheet("data2").GetRow(0).GetCell(3).StringCellValue)
             Assert.Equal(7, book.GetSheet("data2").LastRowNum + 1)
         End Using
+        点击(form, "Button3")
+        Assert.Empty(表格(form, "DataGridView1"))
+        Assert.Empty(表格(form, "DataGridView2"))
+        ' The hourly table is another page; the browser stand-in shows no link to follow there.
+        CType(控件(窗体("生意参谋登陆2"), "WebBrowser1"), WebBrowser).Navigate("http://sycm.taobao.com/hours.htm")
+        等待(Function() 控件(form, "DataGridView3").Visible)
+        Assert.Equal("0000111", shown())
+        Assert.Equal("时段|访客数|支付金额", Join(CType(控件(form, "DataGridView3"), DataGridView).Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray(), "|"))
+        Assert.Equal(4, 表格(form, "DataGridView3").Count)
         Dim hours = 临时文件("分时.xlsx")
         点击(form, "Button4", hours)
         Assert.Equal({"时段|访客数|支付金额"}.Concat(表格(form, "DataGridView3")), 读表(hours))
 
-        点击(form, "Button3")
-        Assert.Empty(表格(form, "DataGridView1"))
-        Assert.Empty(表格(form, "DataGridView2"))
         点击(form, "Button5")
         Assert.Empty(CType(控件(form, "DataGridView3"), DataGridView).Columns)
 

@@ -214,19 +214,28 @@ Module Sites
                 Return "<html><head><title>阿里巴巴1688工作台</title></head><body><div id=""workJsContent"">工作台</div></body></html>"
             Case "sycm.taobao.com"
                 ' 生意参谋: the home page answers signed in with the session's token and the shop's
-                ' data tables; logout.htm leaves it signed out, with an empty token.
+                ' traffic and keyword tables, hours.htm with its hourly table; logout.htm leaves it
+                ' signed out, with an empty token.
                 type = "text/html; charset=utf-8"
                 Dim shop = "韩都衣舍旗舰店"
                 If path = "/logout.htm" Then
                     context.Response.AppendCookie(New Cookie("sycm_token", "", "/") With {.Expired = True})
                     Return "<html><head><title>生意参谋</title></head><body><script>var cfg='Token=;';</script><a href='https://login.taobao.com/member/login.jhtml'>请登录</a></body></html>"
                 End If
-                If path <> "/" Then Return Nothing
+                If path <> "/" AndAlso path <> "/hours.htm" Then Return Nothing
                 Dim token = "t" & Items(data).Where(Function(i) i("shop").ToString() = shop).Sum(Function(i) CLng(i("sales"))).ToString()
                 context.Response.AppendCookie(New Cookie("sycm_token", token, "/"))
                 Dim day = Format(Today.AddDays(-1), "yyyy-MM-dd")
                 Dim top = Items(data).Where(Function(i) i("shop").ToString() = shop).OrderByDescending(Function(i) CInt(i("sales"))).Take(2).ToList()
                 Dim html As New StringBuilder("<html><head><title>生意参谋-" & shop & "</title></head><body><script>var cfg='Token=" & token & ";';</script><div class='shop'>" & shop & "</div>")
+                If path = "/hours.htm" Then
+                    html.Append("<table id='hours'><tr><th>时段</th><th>访客数</th><th>支付金额</th></tr>")
+                    For slot = 0 To 23 Step 6
+                        Dim visitors = top.Sum(Function(i) CInt(i("sales"))) * (slot + 6) \ 144
+                        html.Append("<tr><td>" & slot & ":00</td><td>" & visitors & "</td><td>" & Format(visitors * CDbl(top(0)("price")) / 20, "0.00") & "</td></tr>")
+                    Next
+                    Return html.Append("</table></body></html>").ToString()
+                End If
                 html.Append("<table id='flow'>")
                 For Each i In top
                     For Each source In {"手淘搜索", "直通车", "淘内免费其他"}
@@ -239,11 +248,6 @@ Module Sites
                     For Each word In Related(data, i("title").ToString()).Take(3)
                         html.Append("<tr><td>" & i("title").ToString() & "</td><td>" & day & "</td><td>无线</td><td>" & word & "</td><td>" & Count(data, word) \ 1000 & "</td><td>" & Count(data, word) \ 20000 & "</td></tr>")
                     Next
-                Next
-                html.Append("</table><table id='hours'><tr><th>时段</th><th>访客数</th><th>支付金额</th></tr>")
-                For slot = 0 To 23 Step 6
-                    Dim visitors = top.Sum(Function(i) CInt(i("sales"))) * (slot + 6) \ 144
-                    html.Append("<tr><td>" & slot & ":00</td><td>" & visitors & "</td><td>" & Format(visitors * CDbl(top(0)("price")) / 20, "0.00") & "</td></tr>")
                 Next
                 Return html.Append("</table></body></html>").ToString()
             Case "club.jd.com"
