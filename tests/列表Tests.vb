@@ -21,13 +21,13 @@ Public Class 列表Tests
         Assert.Equal("100012345|10480000022|", Left(rows(22), 22))
         Assert.Equal({"已完成！"}, 消息)
 
-        ' Saved over a larger earlier file, the workbook is whole.
+        ' Saved over a larger earlier file, the workbook is as long as one saved afresh.
+        Dim fresh = 临时文件("京东评价新.xlsx")
+        点击(form, "Button2", fresh)
         Dim file = 临时文件("京东评价.xlsx")
         IO.File.WriteAllBytes(file, New Byte(99999) {})
         点击(form, "Button2", file)
-        Using zip As New IO.Compression.ZipArchive(IO.File.OpenRead(file))
-            Assert.Contains(zip.Entries, Function(entry) entry.FullName = "xl/workbook.xml")
-        End Using
+        Assert.Equal(New IO.FileInfo(fresh).Length, New IO.FileInfo(file).Length)
         Dim sheet = 读表(file)
         Assert.Equal("SKU ID|用户ID|评分|评价|评价日期", sheet(0))
         Assert.Equal("100012345|10480000000|5|质量很好，和图片一样（第1条）|2017/05/01", sheet(1))
