@@ -71,6 +71,7 @@ Public Class _1688广告法
         Conn.Open() '打开库链接
         myda = command.ExecuteReader() '执行命令，赋值Data返回的字段数据
         dt.Load(myda) '调用datatable的Load方法 表对象加载Data数据
+        Conn.Close()
         '链接数据库结束
         Dim posi As Object
         ' InStr gives the position of the "c" in "com"; adding 2 lands on the "m", so "abc.com/x"
@@ -87,8 +88,9 @@ Public Class _1688广告法
         '确定始末
         totalpage = InStr(1, listurl, "page-count") + 12 '抓总页数
         posi = InStr(totalpage, listurl, "</em>") '抓最后一页页数
-        pages = Mid(listurl, totalpage, posi - totalpage)
-        ' Longer than five characters means no page count was found, so one page is assumed.
+        ' Longer than five characters, or no closing tag, means no page count was found, so one
+        ' page is assumed.
+        If posi < totalpage Then pages = 1 Else pages = Mid(listurl, totalpage, posi - totalpage)
         If Len(pages) > 5 Then pages = 1
         ProgressBar1.Visible = True
         ProgressBar1.Maximum = pages
@@ -101,7 +103,6 @@ Public Class _1688广告法
         ' element begins with the rest of that link.
         detailurls = Split(listurl, "https://detail.1688.com/offer") '分割，抓取信息
         For supplierlist As Integer = 1 To UBound(detailurls) Step 1 '循环，不断分割、抓取、拼后续搜索路径
-            supplierlist += 1
             totalpage = 1
             posi = InStr(1, detailurls(supplierlist), """") '分割细化，取最终值
             detailurl = "https://detail.1688.com/offer" + Mid(detailurls(supplierlist), 1, posi - 1) '拼商品详情页路径

@@ -244,9 +244,9 @@ Public Class 京东挖词
         Dim a, b, j
         count1 = 0
         a = Split(TextBox1.Text, vbCrLf)
-        ' Each pass removes rows whose keyword contains that word, and a blank line matches every
-        ' row.
+        ' Each pass removes rows whose keyword contains that word; a blank line is no word.
         For j = 0 To UBound(a)
+            If a(j) = "" Then Continue For
             b = DataGridView1.Rows.Count - 1
             For j1 = 0 To b
                 count1 = 0

@@ -24,8 +24,8 @@ Public Class 拼多多
 
     End Function
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Any error, including indexing past goods_list, jumps to Err, so "已完成" shows and export
-        ' is enabled even after a partial or failed fetch.
+        ' Any error, including indexing past goods_list, jumps to Err, which shows it; export is
+        ' enabled for what was fetched.
         On Error GoTo Err
 
         Dim referurl
@@ -52,7 +52,7 @@ Public Class 拼多多
 
         Next
 Err:
-        MsgBox("已完成")
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("已完成")
         Button2.Enabled = True
         Button3.Enabled = True
     End Sub
@@ -118,6 +118,7 @@ nexti:
         MsgBox("导出成功")
         Exit Sub
 Err:
+        MsgBox("出错：" & Err.Description)
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

@@ -36,8 +36,8 @@ Public Class 百度挖词
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Any error jumps to the end of the handler. The done message, the button re-enabling and
-        ' the hiding of the bar are then skipped.
+        ' Any error jumps to the end of the handler, which shows it instead of the done message;
+        ' the rows found so far can still be exported.
         On Error GoTo Hello1
         ' Every line is queried, including empty ones.
         Dim texts = Split(TextBox1.Text, vbCrLf)
@@ -61,6 +61,10 @@ Public Class 百度挖词
         ProgressBar1.Visible = False
         Exit Sub
 Hello1:
+        MsgBox("出错：" & Err.Description)
+        Button3.Enabled = True
+        Button2.Enabled = True
+        ProgressBar1.Visible = False
     End Sub
 
     Public Function xiangguanci(m)
@@ -83,7 +87,7 @@ Hello1:
             ' Link text longer than 20 characters ends the scan. At most 9 links are read per
             ' page.
             If (l - check) > 20 Then
-                Exit Function
+                Exit For
             Else
                 DataGridView1.Rows.Add(m, Mid(html, check, l - check), "相关词", 1)
             End If

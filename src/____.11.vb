@@ -71,8 +71,8 @@ endstep:
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' A failed request or parse skips that statement and the loop carries on, so bad terms
-        ' just add fewer rows.
+        ' A failed request or parse skips that statement, the term's answer is left empty and the
+        ' loop goes on to the next term, so bad terms just add fewer rows.
         On Error Resume Next
         Dim rev As String
         Dim url As Object
@@ -87,7 +87,9 @@ endstep:
             ' The highlight tags are removed so that keyname holds the plain term.
             rev = Replace(rev, "<b>", "")
             rev = Replace(rev, "</b>", "")
-            Dim obj As JObject = JsonConvert.DeserializeObject(rev)
+            Dim obj As JObject = Nothing
+            obj = JsonConvert.DeserializeObject(rev)
+            If obj Is Nothing Then Continue For
             ' Starts at index 1, skipping the first entry; only entries with exactly three fields
             ' are taken as suggestions.
             For h = 1 To obj("words").Count - 1
@@ -100,7 +102,9 @@ endstep:
                     rev = Gethtml(url)
                     rev = Replace(rev, "<b>", "")
                     rev = Replace(rev, "</b>", "")
-                    Dim obj2 As JObject = JsonConvert.DeserializeObject(rev)
+                    Dim obj2 As JObject = Nothing
+                    obj2 = JsonConvert.DeserializeObject(rev)
+                    If obj2 Is Nothing Then Continue For
                     For j = 1 To obj2("words").Count - 1
                         If obj2("words")(j).Count = 3 Then
                             DataGridView1.Rows.Add(obj("words")(h)("keyname").ToString, obj2("words")(j)("keyname").ToString, "下拉词", 2)
@@ -109,7 +113,9 @@ endstep:
                             rev = Gethtml(url)
                             rev = Replace(rev, "<b>", "")
                             rev = Replace(rev, "</b>", "")
-                            Dim obj3 As JObject = JsonConvert.DeserializeObject(rev)
+                            Dim obj3 As JObject = Nothing
+                            obj3 = JsonConvert.DeserializeObject(rev)
+                            If obj3 Is Nothing Then Continue For
                             For N = 1 To obj3("words").Count - 1
                                 If obj3("words")(N).Count = 3 Then
                                     DataGridView1.Rows.Add(obj2("words")(j)("keyname").ToString, obj3("words")(N)("keyname").ToString, "下拉词", 3)

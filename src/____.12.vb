@@ -11,7 +11,7 @@ Public Class 随机标题
         Dim sjs, t
         t = 1
         For c As Integer = 1 To CInt(Me.TextBox1.Text)
-            ReDim wzsjl(20)
+            ReDim wzs(20)
             zfc = ""
             wzsjb = ""
             ' The core word goes into one of slots 0 to 13.
@@ -22,7 +22,7 @@ Public Class 随机标题
                     wzs(d) = 组合词根.TextBox2.Text
                     wzsjb = wzsjb & wzs(d)
                 Else
-                    zfcjb = cgsz(od.Next(UBound(cgsz)))
+                    zfcjb = cgsz(od.Next(UBound(cgsz) + 1))
                     If InStr(wzsjb, zfcjb.ToString) = 0 Then
                         wzs(d) = zfcjb.ToString
                         wzsjb = wzsjb & wzs(d)
@@ -40,7 +40,7 @@ Public Class 随机标题
             Next
             If Encoding.Default.GetBytes(zfc).Length < 60 Then
                 For d As Integer = 1 To 10
-                    zfcjb = cgsz(od.Next(UBound(cgsz)))
+                    zfcjb = cgsz(od.Next(UBound(cgsz) + 1))
                     ' Only a root that lands the title on exactly 60 bytes is added, so after 10
                     ' tries the title may stay short.
                     If InStr(zfc, zfcjb) = 0 And Encoding.Default.GetBytes(zfc & zfcjb).Length = 60 Then zfc = zfc & zfcjb

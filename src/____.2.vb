@@ -105,7 +105,8 @@ ERR:
         ' There are 20 reviews per page, so a total of 45 gives Ceiling(2.25) = 3 pages.
         page = Math.Ceiling(CInt(json("total").ToString) / 20)
         ProgressBar1.Visible = True
-        ProgressBar1.Maximum = page
+        ' A product with no reviews has no pages, but the bar still shows page 1.
+        ProgressBar1.Maximum = Math.Max(page, 1)
         ProgressBar1.Value = 1
         tol = json("comments").Count - 1
         For j As Integer = 0 To tol
@@ -157,13 +158,13 @@ rowsc:
             Next
         Next
         MsgBox("已完成")
-        rowsc = 0
+        rowsc = 2
         ProgressBar1.Visible = False
         Exit Function
 RESTART:
         ' The page that failed becomes the resume point, and the next call starts again from this
-        ' page.
-        rowsc = iii
+        ' page; a failure before the page loop leaves page 1 to be fetched again.
+        If iii IsNot Nothing Then rowsc = iii
         评价登录.WebBrowser1.Navigate(url)
         评价登录.Show()
         评价登录.Button2.Visible = True

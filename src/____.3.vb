@@ -61,17 +61,26 @@ Public Class 变动提醒
             Dim Html = Gethtml(itemNumId)
             ' This strips the JSONP callback wrapper so the rest parses as JSON.
             Html = Replace(Html, "mtopjsonp1(", "")
-            Html = Replace(Html, ")", "")
-            Dim jo As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.JsonConvert.DeserializeObject(Html)
+            Html = Strings.Left(Html, InStrRev(Html, ")") - 1)
+            ' What this item's answer lacks stays empty, not the previous item's.
+            title = Nothing : price = Nothing
+            Dim jo As Newtonsoft.Json.Linq.JObject = Nothing
+            jo = Newtonsoft.Json.JsonConvert.DeserializeObject(Html)
             title = jo("data")("item")("title").ToString
 
-            Dim DATA As String = jo("data")("apiStack")(0)("value").ToString
+            Dim DATA As String = Nothing
+            DATA = jo("data")("apiStack")(0)("value").ToString
             ' priceText is followed by three characters, a quote, a colon and a quote, before the
             ' value starts. For example, in "priceText":"12.50" StartPos lands on 1 and EndPos on
             ' the closing quote, so price is 12.50.
             StartPos = InStr(1, DATA, "priceText") + Len("priceText") + 3
             EndPos = InStr(StartPos, DATA, Chr(34))
             price = Mid(DATA, StartPos, EndPos - StartPos)
+            ' An item that can't be read keeps its row's place with no values and is not compared.
+            If title Is Nothing Or price Is Nothing Then
+                If y = 0 Then DataGridView1.Rows.Add(ids(id))
+                Continue For
+            End If
 
             ' Rows are only added on the first pass and follow the order of ids, so later passes
             ' can use the id position as the row index. Cells: 0 ID, 1 time, 2 price, 3 new price,

@@ -18,8 +18,7 @@ Public Class 合并文件
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        MergeXlsFile(TextBox1.Text, TextBox2.Text, 1)   '文件路径，保存路径，sheet位置
-        MsgBox("已完成！")
+        If MergeXlsFile(TextBox1.Text, TextBox2.Text, 1) Then MsgBox("已完成！") Else MsgBox("合并失败！") '文件路径，保存路径，sheet位置
     End Sub
 
     Function MergeXlsFile(ByVal strPath As String,
@@ -70,7 +69,10 @@ Public Class 合并文件
         Rowcount = 1 '开始位置 
 
         Do While Len(fileName) <> 0                '打开每个Excel 
+            ' Each file starts with nothing from the one before; one that won't open is passed over.
+            objWorkBook = Nothing : objWorkSheet = Nothing : rng = Nothing : rows = 0 : cell = 0 : data1 = ""
             objWorkBook = objExcal.Workbooks.Open(strPath & fileName)
+            If objWorkBook Is Nothing Then fileName = Dir$() : Continue Do
             '开始读取数据
             Dim a, b, c
             a = fileName

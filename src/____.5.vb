@@ -29,6 +29,9 @@ Public Class 天气后报
         ' The whole result is read before the save dialog opens, so the query runs even if the
         ' user then cancels.
         DT.Load(DR)
+        Connect.Close()
+        ' A query that failed is told, not saved as an empty workbook.
+        If Err.Number <> 0 Then Label3.Visible = False : MsgBox("出错：" & Err.Description) : Exit Sub
         '导出
         Dim SFD As New SaveFileDialog
         SFD.Filter = "Excel Files|*.xlsx"
@@ -78,6 +81,6 @@ Public Class 天气后报
         file = System.IO.File.Create(filename)
         xssfworkbook.Write(file)
         Label3.Visible = False
-        MsgBox("导出成功")
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("导出成功")
     End Sub
 End Class

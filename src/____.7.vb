@@ -88,8 +88,8 @@ Public Class 淘宝挖词
             Next
         Next
 
-        ' bz drops with each removal to follow the shrinking grid. The first row with a keyword is
-        ' kept.
+        ' bz drops with each removal to follow the shrinking grid, and j1 steps back as the next
+        ' row moves into its place. The first row with a keyword is kept.
         bz = DataGridView1.RowCount - 1
         Dim i1, j1
         For i1 = 0 To bz
@@ -99,6 +99,7 @@ Public Class 淘宝挖词
 
                     DataGridView1.Rows.RemoveAt(j1)
                     bz = bz - 1
+                    j1 = j1 - 1
 
 
                 End If
@@ -124,8 +125,8 @@ Public Class 淘宝挖词
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Any failure (network, JSON shape, missing key) jumps to N. Rows already added stay in
-        ' the grid.
+        ' Any failure (network, JSON shape, missing key) jumps to N, which shows it. Rows already
+        ' added stay in the grid.
         On Error GoTo N
 
         GroupBox2.Text = "挖词结果"
@@ -260,7 +261,7 @@ Public Class 淘宝挖词
 
 N:
         GroupBox2.Text = "挖词结果" & ":" & DataGridView1.RowCount & "个词"
-        MsgBox("已完成")
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("已完成")
         ProgressBar1.Visible = False
     End Sub
 
@@ -356,6 +357,8 @@ N:
         Dim jiaoyangcishu = Split(Me.TextBox1.Text, vbCrLf)
 
         For i = 0 To UBound(jiaoyangcishu)
+            ' An empty line is no word.
+            If jiaoyangcishu(i) = "" Then Continue For
             d = Me.DataGridView1.Rows.Count - 1
             For j = 0 To d
                 Dim r = 0

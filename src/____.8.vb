@@ -64,8 +64,8 @@ Public Class 淘宝排名
     End Function
 
     ''' <summary>
-    ''' With Resume Next, a page that fails to load or lacks a field skips only that statement, and
-    ''' the loop goes on. Columns are added only when the grid has none, which is also the state
+    ''' With Resume Next, a page that fails to load is skipped and a field a listing lacks stays
+    ''' empty, and the loop goes on. Columns are added only when the grid has none, which is also the state
     ''' Button3 leaves it in.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -130,11 +130,15 @@ Public Class 淘宝排名
                         StartIndex = InStr(1, Data, "g_page_config = ") + Len("g_page_config = ") '截取发开始字符串      
                         EndIndex = InStr(StartIndex, Data, "g_srp_loadCss()") - Len(";     ") '截止结束字符串 
                         Data = Mid(Data, StartIndex, EndIndex - StartIndex) '截取代码
-                        Dim ObjPC As JObject = JsonConvert.DeserializeObject(Data)
+                        Dim ObjPC As JObject = Nothing
+                        ObjPC = JsonConvert.DeserializeObject(Data)
+                        If ObjPC Is Nothing Then Continue For
                         For W = 0 To ObjPC("mods")("itemlist")("data")("auctions").Count - 1 Step 1
                             ' Exact, case-sensitive match of the listing's nick against the
                             ' entered seller name. W + 1 is the rank within the page.
                             If ObjPC("mods")("itemlist")("data")("auctions")(W)("nick").ToString = TextBox2.Text Then '提取数据
+                                ' Each listing starts empty, so a field it lacks is not an earlier listing's.
+                                Nid = Nothing : Category = Nothing : Title = Nothing : Url2 = "" : PriceOrg = Nothing : PriceNow = Nothing : Area = Nothing : Postage = Nothing : Vol = Nothing : Com = Nothing : Wangwang = Nothing : XinYu2 = Nothing : XinYu = Nothing
                                 Nid = ObjPC("mods")("itemlist")("data")("auctions")(W)("nid")
                                 Category = ObjPC("mods")("itemlist")("data")("auctions")(W)("category")
                                 Title = ObjPC("mods")("itemlist")("data")("auctions")(W)("raw_title")
@@ -222,9 +226,12 @@ Public Class 淘宝排名
                         ' The mobile endpoint returns JSON directly, so no text cutting is needed.
                         ' There is no pause between mobile pages.
                         Data = Gethtml(Url)
-                        Dim ObjMobile As JObject = JsonConvert.DeserializeObject(Data)
+                        Dim ObjMobile As JObject = Nothing
+                        ObjMobile = JsonConvert.DeserializeObject(Data)
+                        If ObjMobile Is Nothing Then Continue For
                         For W = 0 To ObjMobile("listItem").Count - 1 Step 1
                             If ObjMobile("listItem")(W)("nick").ToString = TextBox2.Text Then '提取数据 
+                                Nid = Nothing : Category = Nothing : Title = Nothing : Url2 = "" : PriceOrg = Nothing : PriceNow = Nothing : Area = Nothing : Postage = Nothing : Vol = Nothing : Com = Nothing
                                 Nid = ObjMobile("listItem")(W)("nick")
                                 Category = ObjMobile("listItem")(W)("item_id").ToString
                                 Title = ObjMobile("listItem")(W)("title")

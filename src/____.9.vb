@@ -56,7 +56,7 @@ Public Class 淘宝查数
         On Error GoTo errhand
         Dim Winhttp
         Winhttp = CreateObject("Msxml2.XMLHTTP", "")
-        Winhttp.Open("POST", url, True)
+        Winhttp.Open("POST", url, False)
         Winhttp.setRequestHeader("accept", "application/json, text/javascript, */*; q=0.01")
         Winhttp.setRequestHeader("accept-encoding", "gzip, deflate")
         Winhttp.setRequestHeader("accept-language", "zh-CN,zh;q=0.8")
@@ -129,7 +129,7 @@ errhand:
         End If
         For i = 0 To DataGridView1.RowCount - 2
             Dim keywords = System.Web.HttpUtility.UrlEncode(DataGridView1.Item(1, i).Value.ToString, System.Text.Encoding.UTF8)
-            Dim data1 = "sla=json&isAjaxRequest=true&token=" & token & "&_referer=%2Ftools%2Finsight%2Fqueryresult%3Fkws%3D" & keywords
+            Dim data1 = "&sla=json&isAjaxRequest=true&token=" & token & "&_referer=%2Ftools%2Finsight%2Fqueryresult%3Fkws%3D" & keywords
             If CheckBox2.Checked = True Then
                 ' Seven full days ending yesterday: Today-7 through Today-1 inclusive.
                 shopurl = "https://subway.simba.taobao.com/report/getNetworkPerspective.htm?bidwordstr=" & keywords & "&startDate=" & Format(DateAdd(DateInterval.Day, -7, Today), "yyyy-MM-dd") & "&endDate=" & Format(DateAdd(DateInterval.Day, -1, Today), "yyyy-MM-dd") & "&perspectiveType=1"
@@ -153,10 +153,10 @@ errhand:
                 p3 = 0
             Else
                 p = CInt(oJSON2("result")(0)("impression").ToString)
-                ' ctr and cvr arrive scaled by 10000. For example, 523 / 10000 = 0.0523, shown as
-                ' "5.23%".
-                ctr_add = Format(CInt(oJSON2("result")(0)("ctr").ToString) / 10000, "0.00%")
-                cvr_add = Format(CInt(oJSON2("result")(0)("cvr").ToString) / 10000, "0.00%")
+                ' ctr and cvr arrive scaled by 10000. For example, 523 / 10000 = 0.0523, kept as a
+                ' number as Button1_Click keeps it, so the export writes a numeric cell.
+                ctr_add = CInt(oJSON2("result")(0)("ctr").ToString) / 10000
+                cvr_add = CInt(oJSON2("result")(0)("cvr").ToString) / 10000
                 ' avgPrice is divided by 100. For example, 125 becomes 1.25.
                 cost = CInt(oJSON2("result")(0)("avgPrice").ToString) / 100
                 p3 = CInt(oJSON2("result")(0)("competition").ToString)
@@ -165,7 +165,7 @@ errhand:
                 If oJSON2("result").Count = 2 Then
                     p2 = p
                 Else
-                    p2 = 1
+                    p2 = p
                     pp = 0
                 End If
                 DataGridView1.Item(5, i).Value = p2
@@ -267,6 +267,8 @@ errhand:
             End If
 
         Next
+        ' A finished run starts the next one at the first row again.
+        rowsc = 0
         MsgBox("已完成")
 errhand:
         ProgressBar1.Visible = False
@@ -342,6 +344,7 @@ reload:
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         DataGridView1.Rows.Clear()
+        rowsc = 0
     End Sub
 
     Private Sub 淘宝查数_Load(sender As Object, e As EventArgs) Handles Me.Load

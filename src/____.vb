@@ -10,8 +10,9 @@ Public Class 京东评价
     Public Function Gethtml(url) As String
         On Error GoTo EndGet
         With CreateObject("Msxml2.ServerXMLHTTP")
-            ' The four timeouts are in milliseconds (resolve, connect, send, receive).
-            .SetTimeOuts(100, 100, 100, 100)
+            ' The four timeouts are in milliseconds (resolve, connect, send, receive); 0 waits as long
+            ' as the lookup takes.
+            .SetTimeOuts(0, 60000, 30000, 30000)
             .Open("GET", url, False)
             .Send()
             Gethtml = .responseText
@@ -44,7 +45,8 @@ EndGet:
 
         Dim json As JObject = JsonConvert.DeserializeObject(html)
 
-        ProgressBar1.Maximum = json("maxPage").ToString
+        ' A product with no reviews has no pages, but the bar still shows page 1.
+        ProgressBar1.Maximum = Math.Max(CInt(json("maxPage").ToString), 1)
         For i As Integer = 0 To json("comments").Count - 1
             DataGridView1.Rows.Add(TextBox1.Text, json("comments")(i)("id").ToString, json("comments")(i)("score").ToString, json("comments")(i)("content").ToString, json("comments")(i)("creationTime").ToString)
         Next
@@ -62,6 +64,8 @@ EndGet:
             End If
             url = "http://club.jd.com/comment/productPageComments.action?productId=" & TextBox1.Text & "&score=0&sortType=5&page=" & i & "&pageSize=10&isShadowSku=0"
             html = Gethtml(url)
+            ' A page that can't be read leaves json empty, not the previous page's.
+            json = Nothing
             json = JsonConvert.DeserializeObject(html)
             For j As Integer = 0 To json("comments").Count - 1
                 DataGridView1.Rows.Add(TextBox1.Text, json("comments")(j)("id").ToString, json("comments")(j)("score").ToString, json("comments")(j)("content").ToString, json("comments")(j)("creationTime").ToString)
@@ -69,7 +73,8 @@ EndGet:
             ProgressBar1.Value = ProgressBar1.Value + 1
         Next
         ProgressBar1.Visible = False
-        MsgBox("已完成！")
+        ' A page that failed or could not be read is reported, not passed over.
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("已完成！")
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click

@@ -55,9 +55,10 @@ Public Class 淘口令解密
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim starttb, endtb, TBK As Object
         ' Takes the text between the first two ￥ marks: in "ab￥XYZ￥" starttb is 4 and endtb 7,
-        ' giving "XYZ". Without a second mark endtb is 0 and Mid throws.
+        ' giving "XYZ". Without a second mark there is no code to cut out.
         starttb = InStr(1, TextBox1.Text, "￥") + 1
         endtb = InStr(starttb + 1, TextBox1.Text, "￥")
+        If endtb = 0 Then MsgBox("未找到淘口令") : Exit Sub
         TBK = Mid(TextBox1.Text, starttb, endtb - starttb)
         Dim result As Object = Gethtml("http://www.taokouling.com/index.php?m=api&a=taokoulingjm", "username=YOUR_USERNAME&password=YOUR_PASSWORD&text=" & TBK)
 

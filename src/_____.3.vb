@@ -171,8 +171,7 @@ err_:
         ' with s = 20 to 80.
         For i = 1 To 4 Step 1
             num = i * 20
-            url = url & "&s=" & num
-            re = Gethtml(url)
+            re = Gethtml(url & "&s=" & num)
             re_start = InStr(1, re, "g_page_config = ") + Len("g_page_config = ")
             re_end = InStr(re_start, re, "g_srp_loadCss()") - Len(";     ")
             re = Mid(re, re_start, re_end - re_start)

@@ -21,6 +21,8 @@ Public Class 生成二维码
         url = HttpUtility.UrlEncode(url & "q=" & keyword & "&OpenP4P=true&nid_up=" & id2, System.Text.Encoding.UTF8)
         Dim WC As New System.Net.WebClient()
         WC.DownloadFile("http://qr.liantu.com/api.php?&w=200&text=" & url, Application.StartupPath & "\二维码图\" & TextBox1.Text & id2 & ".png")
+        ' A picture that could not be made is told; the one shown before stays.
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) : Exit Sub
         PictureBox1.ImageLocation = Application.StartupPath & "\二维码图\" & TextBox1.Text & id2 & ".png"
         ' Remembered so the picture click can copy this file.
         road = Application.StartupPath & "\二维码图\" & TextBox1.Text & id2 & ".png"
@@ -28,6 +30,8 @@ Public Class 生成二维码
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         '保存文件
+        ' Until a picture is made there is nothing to save.
+        If road Is Nothing Then Exit Sub
         Dim f As New SaveFileDialog
         f.Filter = "(.png)|*.png"
         If f.ShowDialog = DialogResult.Cancel Then Exit Sub

@@ -20,7 +20,7 @@ L0:
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim 关键词, 页码, 链接, 数组, 源码, phxs, 排序, php1, php2, 价格, 评分, 评价, 销量, 店铺名, ID, i
 
-        关键词 = Replace(TextBox1.Text, " ", "+")
+        关键词 = System.Web.HttpUtility.UrlEncode(TextBox1.Text, System.Text.Encoding.UTF8)
 
         Select Case ComboBox1.SelectedIndex
             Case 0
@@ -73,6 +73,7 @@ L0:
             ' Element 0 is the page text before the first item, so items start at 1; a restarts at
             ' 1 on every page and fills the rank column.
             For a = 1 To UBound(数组)
+                phxs = "" : 价格 = "" : 评分 = "" : 评价 = "" : 销量 = "" : 店铺名 = "" : ID = ""
                 If InStr(1, 数组(a), "title=") <> 0 Then
                     ' The +1 skips the opening quote; the title runs to the closing quote.
                     php1 = InStr(1, 数组(a), "title=") + Len("title=") + 1
@@ -120,8 +121,8 @@ L0:
                     ID = Mid(数组(a), php1, php2 - php1)
                 End If
 
-                ' The field variables are not cleared per item, so a field missing from an item
-                ' keeps the value read for the previous item.
+                ' The field variables are cleared per item, so a field missing from an item stays
+                ' empty.
                 DataGridView1.Rows.Add(a, i, phxs, ID, 店铺名, 价格, 销量, 评分, 评价)
             Next
         Next

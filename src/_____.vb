@@ -53,8 +53,10 @@ Public Class 亚马逊挖词
             url = "https://completion.amazon.cn/search/complete?method=completion&q=" & encode_url & "&search-alias=aps&client=amazon-search-ui-mobile&mkt=3240"
             html = Gethtml(url)
 
-            Dim jsData As JArray
+            ' A seed whose answer can't be read adds nothing, not the previous seed's words.
+            Dim jsData As JArray = Nothing
             jsData = JsonConvert.DeserializeObject(html)
+            If jsData Is Nothing Then Continue For
 
             ' The second element of the response array is read as the list of suggestions.
             For Each szDevice As JToken In jsData(1)
@@ -70,8 +72,9 @@ Public Class 亚马逊挖词
             url = "https://completion.amazon.cn/search/complete?method=completion&q=" & encode_url & "&search-alias=aps&client=amazon-search-ui-mobile&mkt=3240"
             html = Gethtml(url)
 
-            Dim jsData2 As JArray
+            Dim jsData2 As JArray = Nothing
             jsData2 = JsonConvert.DeserializeObject(html)
+            If jsData2 Is Nothing Then Continue For
             For Each szDevice As JToken In jsData2(1)
                 DataGridView1.Rows.Add(DataGridView1.Item(1, i).Value.ToString, szDevice.ToString, "下拉词", "2")
             Next
@@ -97,7 +100,7 @@ Public Class 亚马逊挖词
         Next
 
         GroupBox2.Text = "挖词结果:" & DataGridView1.RowCount & "个词"
-        MsgBox("已完成")
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("已完成")
         Button3.Enabled = True
         Button2.Enabled = True
     End Sub
@@ -189,9 +192,9 @@ Public Class 亚马逊挖词
 
         Dim row, act
 
-        ' Rows containing any word are removed. An empty line matches every row and clears the
-        ' grid.
+        ' Rows containing any word are removed. An empty line is no word.
         For i As Integer = 0 To UBound(tempStr)
+            If tempStr(i) = "" Then Continue For
             row = DataGridView1.Rows.Count - 1
             Dim k
             For k = 0 To row

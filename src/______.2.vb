@@ -72,6 +72,8 @@ Public Class 今日头条搜索
             html = Gethtml(url)
             ' Each request blocks, so this lets the form repaint between pages.
             Application.DoEvents()
+            ' A page that can't be read adds nothing, not the previous page's rows again.
+            jsonObj = Nothing
             jsonObj = JsonConvert.DeserializeObject(html)
             For l = 0 To jsonObj("data").Count - 1
                 ' Entries with exactly two properties are skipped. Every other entry becomes one
@@ -82,7 +84,7 @@ Public Class 今日头条搜索
                 End If
             Next
         Next
-        MsgBox("已完成！")
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("已完成！")
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -118,6 +120,7 @@ Public Class 今日头条搜索
         book.Write(f)
         MsgBox("导出成功")
 errH:
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 
     Private Sub DataGridView1_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView1.CellPainting

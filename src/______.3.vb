@@ -71,7 +71,7 @@ Public Class 店铺查询
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Any failure (missing JSON field, bad number, negative Mid length, progress value out of
-        ' range) jumps to ending with no message. Rows already added stay in the grid.
+        ' range) jumps to ending, which shows it. Rows already added stay in the grid.
         On Error GoTo ending
         Dim allprice
         Dim text1
@@ -119,9 +119,8 @@ Public Class 店铺查询
             ProgressBar1.Value = 1
             For i As Integer = 0 To jsonObj("items").Count - 1
                 sum_sales_amount += CType(jsonObj("items")(i)("sold").ToString, Integer)
-                ' In this branch the estimated revenue is a sum of unit prices, not of price times
-                ' units sold as in the other branches.
-                sum_sales_price += CType(jsonObj("items")(i)("price").ToString, Integer)
+                ' The estimated revenue is price times units sold, as in the other branches.
+                sum_sales_price += CDbl(jsonObj("items")(i)("price").ToString) * CDbl(jsonObj("items")(i)("sold").ToString)
                 ' This branch shows total_results, not sum_goods.
                 sum_goods += CType(jsonObj("items")(i)("totalSoldQuantity").ToString, Integer)
                 DataGridView1.Rows.Add(addtotal, shop_title, jsonObj("items")(i)("title").ToString, jsonObj("items")(i)("item_id").ToString, CDbl(jsonObj("items")(i)("price").ToString), CDbl(jsonObj("items")(i)("sold").ToString), CDbl(jsonObj("items")(i)("totalSoldQuantity").ToString))
@@ -140,7 +139,7 @@ Public Class 店铺查询
 
                 For i As Integer = 0 To jsonObj("items").Count - 1
                     sum_sales_amount += CType(jsonObj("items")(i)("sold").ToString, Integer)
-                    sum_sales_price += CType(jsonObj("items")(i)("price").ToString, Integer)
+                    sum_sales_price += CDbl(jsonObj("items")(i)("price").ToString) * CDbl(jsonObj("items")(i)("sold").ToString)
                     DataGridView1.Rows.Add(addtotal, shop_title, jsonObj("items")(i)("title").ToString, jsonObj("items")(i)("item_id").ToString, CDbl(jsonObj("items")(i)("price").ToString), CDbl(jsonObj("items")(i)("sold").ToString), CDbl(jsonObj("items")(i)("totalSoldQuantity").ToString))
                     addtotal += 1
                 Next
@@ -172,9 +171,8 @@ Public Class 店铺查询
             For i As Integer = 0 To jsonObj("items").Count - 1
                 ProgressBar1.Value = page
                 sum_sales_amount += CType(jsonObj("items")(i)("sold").ToString, Integer)
-                ' CType rounds the price string to an Integer before multiplying. A price of
-                ' "12.90" with 40 sold adds 13*40 = 520.
-                sum_sales_price = CType(jsonObj("items")(i)("price").ToString, Integer) * CType(jsonObj("items")(i)("sold").ToString, Integer) + sum_sales_price
+                ' The price keeps its cents: "12.90" with 40 sold adds 516.
+                sum_sales_price = CDbl(jsonObj("items")(i)("price").ToString) * CType(jsonObj("items")(i)("sold").ToString, Integer) + sum_sales_price
                 sum_goods += CType(jsonObj("items")(i)("totalSoldQuantity").ToString, Integer)
                 ' These cells hold strings while later pages hold numbers. The export converts
                 ' both through ToString.
@@ -193,7 +191,7 @@ Public Class 店铺查询
 
                 For i As Integer = 0 To jsonObj("items").Count - 1
                     sum_sales_amount += CType(jsonObj("items")(i)("sold").ToString, Integer)
-                    sum_sales_price = CType(jsonObj("items")(i)("price").ToString, Integer) * CType(jsonObj("items")(i)("sold").ToString, Integer) + sum_sales_price
+                    sum_sales_price = CDbl(jsonObj("items")(i)("price").ToString) * CType(jsonObj("items")(i)("sold").ToString, Integer) + sum_sales_price
                     DataGridView1.Rows.Add(addtotal, shop_title, jsonObj("items")(i)("title").ToString, jsonObj("items")(i)("item_id").ToString, CDbl(jsonObj("items")(i)("price").ToString), CInt(jsonObj("items")(i)("sold").ToString), CInt(jsonObj("items")(i)("totalSoldQuantity").ToString))
                     addtotal += 1
                 Next
@@ -238,10 +236,8 @@ Public Class 店铺查询
             Dim end1 = UBound(Strs)
             Start = 1
             ProgressBar1.Value = 1
-            ' Grid rows are addressed from index 0 here, so the grid should be empty when this
-            ' branch starts. Otherwise the values go into the older rows while blank rows are
-            ' appended.
-            addtotal = 0
+            ' Rows are added after those of earlier queries, so addtotal starts at the row count.
+            addtotal = DataGridView1.Rows.Count
             For i As Integer = 0 To end1 - 1
                 DataGridView1.Rows.Add()
                 DataGridView1.Rows(addtotal).Cells(0).Value = CStr(i + 1)
@@ -281,7 +277,7 @@ Public Class 店铺查询
             Strs = Split(html, "J_SearchAsync\")
             ' The number of "J_SearchAsync\" occurrences is used as the page count.
             text1 = UBound(Strs)
-            begin = DataGridView1.Rows.Count
+            begin = end1
             If text1 > 1 Then
                 For page = 2 To text1
                     ' Each page reloads search.htm to get the async search URL again, then adds
@@ -346,6 +342,7 @@ Public Class 店铺查询
 ending:
         ' Reached both after success and after an error.
         ProgressBar1.Visible = False
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 
     ''' <summary>
@@ -389,9 +386,9 @@ ending:
                 End If
                 Dim dataRow As NPOI.SS.UserModel.ICell = row.CreateCell(j)
                 If j = 4 Or j = 5 Or j = 6 Then
-                    ' CInt rounds the value, so a price of 12.9 is exported as 13. A non-numeric
-                    ' value jumps to ending and the file is never written.
-                    dataRow.SetCellValue(CInt(DataGridView1(j, i).Value.ToString))
+                    ' Written as a number with its decimals. A non-numeric value jumps to ending and
+                    ' the file is never written.
+                    dataRow.SetCellValue(CDbl(DataGridView1(j, i).Value.ToString))
                 Else
                     dataRow.SetCellValue(DataGridView1(j, i).Value.ToString)
                 End If

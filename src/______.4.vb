@@ -3,8 +3,8 @@ Public Class 生意参谋登录
     Public token
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim websource = WebBrowser1.DocumentText
-        ' Proceeds only when the page has no empty Token=; entry.
-        If InStr(1, websource, "Token=;") = 0 Then
+        ' Proceeds only when the page has a Token= entry and it is not empty.
+        If InStr(1, websource, "Token=") > 0 And InStr(1, websource, "Token=;") = 0 Then
             ' The +6 skips Token and one more character, so Token=ab12; yields ab12.
             Dim a = InStr(1, websource, "Token") + 6
             Dim b = InStr(a, websource, ";")

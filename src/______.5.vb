@@ -51,7 +51,8 @@ gs:
         ' Disabled because DoEvents in the loops would otherwise let a second click start another
         ' run.
         Button1.Enabled = False
-        Call FolderBrowserDialog1.ShowDialog()
+        ' Without a chosen folder there is nowhere to save the pictures.
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.Cancel Then Button1.Enabled = True : Exit Sub
         Dim path, webpath, keyword, url, html, zk, zuobu, a
         path = FolderBrowserDialog1.SelectedPath
         webpath = Split(TextBox1.Text, vbNewLine)
@@ -81,7 +82,10 @@ gs:
                     url = "https://s.m.taobao.com/search?event_submit_do_new_search_auction=1&_input_charset=utf-8&topSearch=1&atype=b&searchfrom=1&action=home%3Aredirect_app_action&from=1&q=" & keyword & "&sst=1&n=20&buying=buyitnow&m=api4h5&abtest=25&wlsort=25&page=" & zk
                     html = Gethtml(url)
                     Sleep(500)
-                    Dim data As JObject = JsonConvert.DeserializeObject(html)
+                    ' A page that can't be read is skipped, not taken for the previous page.
+                    Dim data As JObject = Nothing
+                    data = JsonConvert.DeserializeObject(html)
+                    If data Is Nothing Then Continue For
 
                     For i = 0 To data("listItem").Count - 1
                         Application.DoEvents()
@@ -103,7 +107,8 @@ gs:
             Next
         End If
 
-        MsgBox("已完成！")
+        ' A failed page or picture is reported, not passed over.
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) Else MsgBox("已完成！")
         Button1.Enabled = True
     End Sub
 

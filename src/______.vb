@@ -28,7 +28,8 @@ Public Class 今日头条挖词
         End Try
     End Function
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Any error skips just the failing statement, and the run carries on.
+        ' Any error skips just the failing statement, and the run carries on; a word whose answer
+        ' can't be read adds nothing.
         On Error Resume Next
         ' One keyword per line; an empty line still becomes an entry.
         Dim keywords = Split(TextBox1.Text, vbCrLf)
@@ -40,7 +41,9 @@ Public Class 今日头条挖词
             temp = System.Web.HttpUtility.UrlEncode(keywords(i), System.Text.Encoding.UTF8)
             Dim xlcUrl = "http://www.toutiao.com/search/related/?keyword=" & temp
             Dim returnvalue = Gethtml(xlcUrl)
-            Dim jo1 As JObject = JsonConvert.DeserializeObject(returnvalue)
+            Dim jo1 As JObject = Nothing
+            jo1 = JsonConvert.DeserializeObject(returnvalue)
+            If jo1 Is Nothing Then Continue For
             ' Each suggestion is queried again, down to level 3. With 10 suggestions per level,
             ' one seed costs 1 + 10 + 100 = 111 requests.
             For k1 = 0 To jo1("data").Count - 1
@@ -51,13 +54,17 @@ Public Class 今日头条挖词
                 temp = System.Web.HttpUtility.UrlEncode(jo1("data")(k1).ToString, System.Text.Encoding.UTF8)
                 xlcUrl = "http://www.toutiao.com/search/related/?keyword=" & temp
                 returnvalue = Gethtml(xlcUrl)
-                Dim jo2 As JObject = JsonConvert.DeserializeObject(returnvalue)
+                Dim jo2 As JObject = Nothing
+                jo2 = JsonConvert.DeserializeObject(returnvalue)
+                If jo2 Is Nothing Then Continue For
                 For k2 = 0 To jo2("data").Count - 1
                     DataGridView1.Rows.Add(jo1("data")(k1).ToString, "下拉词", 2, jo2("data")(k2).ToString)
                     temp = System.Web.HttpUtility.UrlEncode(jo2("data")(k2).ToString, System.Text.Encoding.UTF8)
                     xlcUrl = "http://www.toutiao.com/search/related/?keyword=" & temp
                     returnvalue = Gethtml(xlcUrl)
-                    Dim jo3 As JObject = JsonConvert.DeserializeObject(returnvalue)
+                    Dim jo3 As JObject = Nothing
+                    jo3 = JsonConvert.DeserializeObject(returnvalue)
+                    If jo3 Is Nothing Then Continue For
                     For k3 As Integer = 0 To jo3("data").Count - 1
                         DataGridView1.Rows.Add(jo2("data")(k2).ToString, "下拉词", 3, jo3("data")(k3).ToString)
                     Next
@@ -91,7 +98,9 @@ Public Class 今日头条挖词
                 Dim xlcUrl = "http://www.toutiao.com/search_content/?offset=0&format=json&keyword=" & temp & "&autoload=true&count=20&cur_tab=1"
                 Dim returnvalue = Gethtml(xlcUrl)
                 Application.DoEvents()
-                Dim jo1 As JObject = JsonConvert.DeserializeObject(returnvalue)
+                Dim jo1 As JObject = Nothing
+                jo1 = JsonConvert.DeserializeObject(returnvalue)
+                If jo1 Is Nothing Then Continue For
                 ' Picks the first data entry with exactly two child tokens and reads its queries.
                 For k2 = 0 To jo1("data").Count - 1
                     If jo1("data")(k2).count = 2 Then
@@ -129,7 +138,7 @@ Public Class 今日头条挖词
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' Any error jumps to the end with no message.
+        ' Any error jumps to the end, which shows it.
         On Error GoTo 1
         Dim sfd As New SaveFileDialog
         sfd.Filter = "Excel Files|*.xlsx"
@@ -160,5 +169,6 @@ Public Class 今日头条挖词
         workbook.Write(file)
         MsgBox("导出成功")
 1:
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 End Class

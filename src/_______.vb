@@ -32,7 +32,8 @@ L0:
         Loop
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Any failed request or parse continues with the next statement, without a message.
+        ' Any failed request or parse continues with the next statement; the failure is told at
+        ' the end.
         On Error Resume Next
         Dim i As Integer
         Dim bt
@@ -72,6 +73,8 @@ L0:
             Sleep(1000)
 
 
+            ' A page that can't be read adds nothing, not the previous page's rows again.
+            json = Nothing
             json = JsonConvert.DeserializeObject(t)
             Dim counts1 As Integer = json("data")("list").Count - 1
             For i1 = 0 To counts1
@@ -80,6 +83,7 @@ L0:
         Next p
         Button2.Enabled = True
         Button3.Enabled = True
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -121,5 +125,6 @@ L0:
 
         MsgBox("导出成功")
 L0:
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 End Class

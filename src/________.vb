@@ -15,7 +15,7 @@ Public Class 生意参谋数据拷贝
     End Sub
     '导出DataGridView到EXCEL
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' Any error from here on jumps to out, so the export ends with no message.
+        ' Any error from here on jumps to out, which shows it; an empty cell is written empty.
         On Error GoTo out
         Dim sfd As New SaveFileDialog
         sfd.Filter = "Excel Files|*.xlsx"
@@ -53,7 +53,7 @@ Public Class 生意参谋数据拷贝
 
                 cell = row.CreateCell(icol)
                 ' icol always equals j, so each sheet column matches its grid column.
-                cell.SetCellValue(Me.DataGridView1(icol, i).Value.ToString())
+                cell.SetCellValue(If(Me.DataGridView1(icol, i).Value, "").ToString())
                 icol += 1
             Next
         Next
@@ -78,7 +78,7 @@ Public Class 生意参谋数据拷贝
 
 
                 cell = row.CreateCell(icol)
-                cell.SetCellValue(Me.DataGridView2(icol, i).Value.ToString())
+                cell.SetCellValue(If(Me.DataGridView2(icol, i).Value, "").ToString())
                 icol += 1
             Next
         Next
@@ -88,6 +88,7 @@ Public Class 生意参谋数据拷贝
         book.Write(file)
         MsgBox("导出成功")
 out:
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
@@ -98,7 +99,7 @@ out:
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        ' As in Button2, any error skips to out with no message.
+        ' As in Button2, any error skips to out, which shows it.
         On Error GoTo out
         Dim sfd As New SaveFileDialog
         sfd.Filter = "Excel Files|*.xlsx"
@@ -134,7 +135,7 @@ out:
 
 
                 cell = row.CreateCell(icol)
-                cell.SetCellValue(Me.DataGridView3(icol, i).Value.ToString())
+                cell.SetCellValue(If(Me.DataGridView3(icol, i).Value, "").ToString())
                 icol += 1
             Next
         Next
@@ -144,6 +145,7 @@ out:
         book.Write(file)
         MsgBox("导出成功")
 out:
+        If Err.Number <> 0 Then MsgBox("出错：" & Err.Description)
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click

@@ -305,6 +305,8 @@ Public Class 生e经
                     End If
                 End If
             Next
+            ' A plain option that ends the list is added too, under its own subcategory.
+            If ComboBox1.Text <> "行业数据" And bb = 2 Then nTreeNode.Nodes.Add(CStr(ff), CStr(gg)) : bb = 1
 
         Next
 
@@ -388,7 +390,7 @@ L0:     MsgBox("获取类目树失败，请确定生e经能看到类目树或稍
             Exit Sub
         Else
             t = 1
-            Do While nTopNode.Parent Is Nothing
+            Do While nTopNode.Parent.Parent IsNot Nothing
                 nTopNode = nTopNode.Parent
                 t = 2
             Loop
@@ -633,7 +635,7 @@ L0:     MsgBox("获取类目树失败，请确定生e经能看到类目树或稍
             Exit Sub
         Else
             t = 1
-            Do While nTopNode.Parent Is Nothing
+            Do While nTopNode.Parent.Parent IsNot Nothing
                 nTopNode = nTopNode.Parent
                 t = 2
             Loop

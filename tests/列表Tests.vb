@@ -56,6 +56,11 @@ Public Class 列表Tests
         点击(form, "Button3")
         Assert.Empty(表格(form))
         Assert.False(控件(form, "Button2").Enabled)
+
+        ' 导航仪 under 车载用品 has its own id, not 除螨仪's.
+        tree.SelectedNode = tree.Nodes.Find("66", True)(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "导航仪")
+        点击(form, "Button1")
+        Assert.Equal({"车载导航仪高清"}, 表格(form).Select(Function(r) Split(r, "|")(3)))
     End Sub
 
     <Fact>
@@ -78,6 +83,12 @@ Public Class 列表Tests
 
         点击(form, "Button3")
         Assert.Empty(表格(form))
+
+        ' An item nobody has ordered yet has no order count, not the one before it.
+        控件(form, "TextBox1").Text = "仪"
+        CType(控件(form, "ComboBox3"), ComboBox).SelectedIndex = 0
+        点击(form, "Button1")
+        Assert.Equal({"812", ""}, 表格(form).Select(Function(r) Split(r, "|")(6)))
     End Sub
 
     <Fact>
@@ -129,9 +140,10 @@ Public Class 列表Tests
         Assert.Equal("雪纺韩版连衣裙碎花", 控件(form, "TextBox3").Text)
         Assert.Equal("2017-06-30 23:59:59", 控件(form, "TextBox4").Text)
 
-        ' Without a second ￥ the code can't be cut out, and the click fails.
+        ' Without a second ￥ the code can't be cut out, and the user is told so.
         控件(form, "TextBox1").Text = "复制这条信息￥Zx9QpL2mNs后打开手机淘宝"
-        Assert.ThrowsAny(Of ArgumentException)(Sub() CType(控件(form, "Button1"), Button).PerformClick())
+        点击(form, "Button1")
+        Assert.Equal({"未找到淘口令"}, 消息)
         Assert.Equal("雪纺韩版连衣裙碎花", 控件(form, "TextBox3").Text)
     End Sub
 
@@ -148,6 +160,10 @@ Public Class 列表Tests
     <Fact>
     Sub 生成二维码并另存()
         Dim form = 打开("生成二维码")
+        Dim clickPicture = Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(控件(form, "PictureBox1"), {EventArgs.Empty})
+        ' Before a picture is made, clicking it saves nothing.
+        clickPicture()
+        Assert.Empty(消息)
         控件(form, "TextBox1").Text = "连衣裙"
         控件(form, "TextBox2").Text = "https://item.taobao.com/item.htm?id=5210001"
         点击(form, "Button1")
@@ -159,9 +175,14 @@ Public Class 列表Tests
         窗体("批量生成二维码").Close()
         files.Enqueue(copy)
         timer.Start()
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(控件(form, "PictureBox1"), {EventArgs.Empty})
+        clickPicture()
         Assert.Equal({"已完成！"}, 消息)
         Assert.Equal(搜索链接("连衣裙", "5210001"), 读码(copy))
+
+        ' A keyword that can't be a file name: the failure is told.
+        控件(form, "TextBox1").Text = "连衣裙/夏"
+        点击(form, "Button1")
+        Assert.StartsWith("出错：", 消息.Last())
     End Sub
 
     <Fact>

@@ -56,6 +56,7 @@ Public Class 合并文件Tests
         控件(form, "TextBox1").Text = folder
         控件(form, "TextBox2").Text = 临时文件("空.xlsx")
         点击(form, "Button3")
+        Assert.Equal({"合并失败！"}, 消息)
         Assert.False(IO.File.Exists(控件(form, "TextBox2").Text))
     End Sub
 End Class

@@ -33,5 +33,14 @@ Public Class 工具箱Tests
             Loop
             Assert.True(rest.Length < 3, title)
         Next
+
+        ' Few roots: no title holds a word twice.
+        控件(form, "TextBox1").Text = "红色" & vbCrLf & "长款"
+        控件(form, "TextBox3").Text = ""
+        点击(form, "Button1")
+        控件(dialog, "TextBox1").Text = "100"
+        点击(dialog, "Button1")
+        titles = Split(控件(form, "TextBox3").Text, vbCrLf).Take(100).ToArray()
+        Assert.All(titles, Sub(t) Assert.True({"红色", "长款", "女装"}.All(Function(r) t.Length - t.Replace(r, "").Length <= r.Length), t))
     End Sub
 End Class

@@ -65,9 +65,18 @@ Public Class 挖词Tests
         Assert.Equal(rows.Count, rows.Distinct().Count())
         Assert.Contains("保温杯|保温杯女|下拉词|1", rows)
         Assert.Contains("保温杯|儿童保温杯|相关词|1", rows)
+        ' Related words are searched for theirs too.
+        Assert.Contains(rows, Function(r) r.StartsWith("透明手机壳|") And r.EndsWith("|相关词|2"))
         Assert.True(控件(form, "Button3").Enabled)
         点击(form, "Button2")
         Assert.Empty(表格(form))
+
+        ' A word with no related searches: the failure is told and the form is usable again.
+        控件(form, "TextBox1").Text = "zzz"
+        点击(form, "Button1")
+        Assert.StartsWith("出错：", 消息.Last())
+        Assert.True(控件(form, "Button2").Enabled)
+        Assert.False(控件(form, "ProgressBar1").Visible)
     End Sub
 
     <Fact>

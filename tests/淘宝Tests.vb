@@ -47,7 +47,7 @@ Public Class 淘宝Tests
         点击(form, "Button4")
         Assert.Equal({"保温杯女", "保温杯女便携"}, 表格(form).Select(Function(r) Split(r, "|")(1)))
         Assert.Equal("筛选后共有2个关键词", 控件(form, "GroupBox2").Text)
-        控件(form, "TextBox1").Text = "便携"
+        控件(form, "TextBox1").Text = "便携" & vbCrLf
         点击(form, "Button6")
         Assert.Equal({"保温杯女"}, 表格(form).Select(Function(r) Split(r, "|")(1)))
         Assert.Equal("过滤后共有1个关键词", 控件(form, "GroupBox2").Text)
@@ -175,11 +175,16 @@ Public Class 淘宝Tests
     <Fact>
     Sub 直通车图下载手淘广告图()
         Dim form = 打开("直通车图下载")
+        控件(form, "TextBox1").Text = "连衣裙"
+        CType(控件(form, "CheckBox2"), CheckBox).Checked = True
+        ' Without a chosen folder nothing is fetched or saved.
+        点击(form, "Button1", "")
+        Assert.Empty(消息)
+        Assert.True(控件(form, "Button1").Enabled)
+
         Dim folder = 临时文件("直通车图")
         IO.Directory.CreateDirectory(folder)
         form.GetType().GetProperty("FolderBrowserDialog1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form).SelectedPath = folder
-        控件(form, "TextBox1").Text = "连衣裙"
-        CType(控件(form, "CheckBox2"), CheckBox).Checked = True
         点击(form, "Button1")
         Assert.Equal({"已完成！"}, 消息)
         ' The ad items of ten pages of 20: id, keyword, page, index on the page.
@@ -195,10 +200,12 @@ Public Class 淘宝Tests
         Dim original = IO.File.ReadAllText(data)
         Try
             Dim form = 打开("变动提醒")
-            控件(form, "TextBox1").Text = "5210001" & vbCrLf & "5210002"
+            ' 5219999 is no item: its row stays empty and is never taken as changed.
+            控件(form, "TextBox1").Text = "5210001" & vbCrLf & "5219999" & vbCrLf & "5210002"
             控件(form, "TextBox2").Text = "0.005"
             点击(form, "Button2")
             Assert.Equal({"5210001", "75.00", "", "雪纺韩版连衣裙碎花", ""}, Split(表格(form)(0), "|").Where(Function(c, i) i <> 1))
+            Assert.Equal("5219999|||||", 表格(form)(1))
 
             IO.File.WriteAllText(data, original.Replace("""id"": ""5210001"", ""title"": ""雪纺韩版连衣裙碎花"", ""category"": ""50010850"", ""pdd"": [""45"", ""57""], ""price"": ""75.00""", """id"": ""5210001"", ""title"": ""雪纺韩版连衣裙碎花"", ""category"": ""50010850"", ""pdd"": [""45"", ""57""], ""price"": ""69.00"""))
             timer.Start()

@@ -53,9 +53,12 @@ Public MustInherit Class 界面
                     If ok Is Nothing Then form.Close() Else ok.PerformClick()
                 Case "DialogForm"
                     ' A file dialog has plain ComboBoxes, the second taking the name; a folder
-                    ' dialog is confirmed with the folder it was given.
+                    ' dialog is confirmed with the folder it was given, or cancelled for an empty name.
                     Dim boxes = 全部(form).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
-                    If boxes.Count < 2 Then
+                    If boxes.Count < 2 AndAlso files.Count > 0 AndAlso files.Peek() = "" Then
+                        files.Dequeue()
+                        form.Close()
+                    ElseIf boxes.Count < 2 Then
                         CType(全部(form).First(Function(c) TypeOf c Is Button AndAlso c.Text = "OK"), Button).PerformClick()
                     ElseIf files.Count = 0 Then
                         form.Close()

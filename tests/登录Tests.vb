@@ -59,6 +59,8 @@ Public Class 登录Tests
         Assert.Contains(rows, Function(r) r.StartsWith("均码|12554|") And r.EndsWith("|尺码|属性数据|雪纺连衣裙"))
 
         选类目(form, "品牌数据", "50010850")
+        ' The sub-industry that ends 女装's list is there too.
+        Assert.Equal({"50010850", "162104"}, tree.Nodes("4").Nodes("16").Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
         点击(form, "Button2")
         rows = 表格(form)
         Assert.Equal(4, rows.Count)
@@ -96,6 +98,10 @@ Public Class 登录Tests
         ' Signed out, the page's token is empty and the choices are not filled.
         choices.Items.Clear()
         CType(控件(signIn, "WebBrowser1"), WebBrowser).Navigate("https://sycm.taobao.com/logout.htm")
+        等待(Function() False, 2)
+        Assert.Empty(choices.Items)
+        ' Nor on a page with no token entry at all.
+        CType(控件(signIn, "WebBrowser1"), WebBrowser).Navigate("https://i.taobao.com/my_taobao.htm")
         等待(Function() False, 2)
         Assert.Empty(choices.Items)
     End Sub

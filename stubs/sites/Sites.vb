@@ -76,11 +76,13 @@ Module Sites
                 Dim q = query("wd")
                 Dim html As New StringBuilder("<html><head><title>" & q & "_百度搜索</title></head><body>")
                 html.Append("<div id=""content"">百度为您找到相关结果约" & Count(data, q) & "个</div>")
-                html.Append("<div id=""rs""><div class=""tt"">相关搜索</div><table><tr>")
+                ' A word nothing is related to gets no related-search section.
+                If Related(data, q).Any() Then html.Append("<div id=""rs""><div class=""tt"">相关搜索</div><table><tr>")
                 For Each word In Related(data, q).Take(9)
                     html.Append("<th><a href=""/s?wd=" & HttpUtility.UrlEncode(word, Encoding.UTF8) & """>" & word & "</a></th>")
                 Next
-                html.Append("</tr></table></div><div id=""foot""><a href=""//help.baidu.com/"">帮助 举报 用户反馈 企业推广 百度首页 使用百度前必读</a></div></body></html>")
+                If Related(data, q).Any() Then html.Append("</tr></table></div>")
+                html.Append("<div id=""foot""><a href=""//help.baidu.com/"">帮助 举报 用户反馈 企业推广 百度首页 使用百度前必读</a></div></body></html>")
                 Return html.ToString()
             Case "so.m.jd.com"
                 ' The list comes as a JSON string, the typed word first, then the suggestions.
@@ -277,7 +279,8 @@ Module Sites
                     Dim id = i("id").ToString()
                     html.Append("<li  qrdata=""|" & id & """><div class=""item""><a class=""product"" href=""//www.aliexpress.com/item/" & id & ".html"" title=""" & i("title").ToString() & """ data-product-id=""" & id & """>" & i("title").ToString() & "</a>")
                     html.Append("<span class=""price"">US $" & i("price").ToString() & "</span><span class=""star"" title=""Star Rating: " & (CInt(i("credit")) / 4).ToString("0.0") & " out of 5""></span>")
-                    html.Append("<a class=""rate-num"">Feedback(" & i("comments").ToString() & ")</a><em>Orders (" & i("sales").ToString() & ")</em>")
+                    ' An item nobody has ordered yet shows no order count.
+                    html.Append("<a class=""rate-num"">Feedback(" & i("comments").ToString() & ")</a>" & If(CInt(i("sales")) = 0, "", "<em>Orders (" & i("sales").ToString() & ")</em>"))
                     html.Append("<a class=""store ""   >" & i("shop").ToString() & "</a></div></li>")
                 Next
                 Return html.Append("</ul></body></html>").ToString()
@@ -355,7 +358,9 @@ Module Sites
             Next
             Return html.Append("</select><span>所有品牌</span><select name='brand'><option value=''>全部</option></select></body></html>").ToString()
         End If
-        ' The category asked for, its items, and the month's weight on their sales.
+        ' The category asked for (cid a group's category, subcid one of its sub-industries), its
+        ' items, and the month's weight on their sales.
+        If Not data("categories").Any(Function(c) c("id").ToString() = query("cid")) Then Return html.Append("<table></table></body></html>").ToString()
         Dim id = If(query("subcid") <> "", query("subcid"), query("cid"))
         Dim found = Category(data, id)
         Dim month = CInt(query("year")) * 12 + CInt(query("month"))
