@@ -21,13 +21,12 @@ Public Class 列表Tests
         Assert.Equal("100012345|10480000022|", Left(rows(22), 22))
         Assert.Equal({"已完成！"}, 消息)
 
-        ' Saved over a larger earlier file, the workbook is as long as one saved afresh.
-        Dim fresh = 临时文件("京东评价新.xlsx")
-        点击(form, "Button2", fresh)
+        ' Saved over a larger earlier file, the workbook ends with its zip directory's last record.
         Dim file = 临时文件("京东评价.xlsx")
         IO.File.WriteAllBytes(file, New Byte(99999) {})
         点击(form, "Button2", file)
-        Assert.Equal(New IO.FileInfo(fresh).Length, New IO.FileInfo(file).Length)
+        Dim bytes = IO.File.ReadAllBytes(file)
+        Assert.Equal({&H50, &H4B, 5, 6}, bytes.Skip(bytes.Length - 22).Take(4).Select(Function(b) CInt(b)))
         Dim sheet = 读表(file)
         Assert.Equal("SKU ID|用户ID|评分|评价|评价日期", sheet(0))
         Assert.Equal("100012345|10480000000|5|质量很好，和图片一样（第1条）|2017/05/01", sheet(1))
@@ -161,9 +160,12 @@ Public Class 列表Tests
     Sub 生成二维码并另存()
         Dim form = 打开("生成二维码")
         Dim clickPicture = Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(控件(form, "PictureBox1"), {EventArgs.Empty})
-        ' Before a picture is made, clicking it saves nothing.
+        ' Before a picture is made, clicking it asks for no file and saves nothing.
+        files.Enqueue(临时文件("无.png"))
+        timer.Start()
         clickPicture()
-        Assert.Empty(消息)
+        Assert.Equal(1, files.Count)
+        files.Clear()
         控件(form, "TextBox1").Text = "连衣裙"
         控件(form, "TextBox2").Text = "https://item.taobao.com/item.htm?id=5210001"
         点击(form, "Button1")

@@ -101,7 +101,7 @@ Public Class 登录Tests
         等待(Function() False, 2)
         Assert.Empty(choices.Items)
         ' Nor on a page with no token entry at all.
-        CType(控件(signIn, "WebBrowser1"), WebBrowser).Navigate("https://i.taobao.com/my_taobao.htm")
+        CType(控件(signIn, "WebBrowser1"), WebBrowser).Navigate("https://item.taobao.com/item.htm?id=5210001")
         等待(Function() False, 2)
         Assert.Empty(choices.Items)
     End Sub
