@@ -64,9 +64,9 @@ Public Class 淘宝排名
     End Function
 
     ''' <summary>
-    ''' With Resume Next, a page that fails to load is skipped and a field a listing lacks stays
-    ''' empty, and the loop goes on. Columns are added only when the grid has none, which is also the state
-    ''' Button3 leaves it in.
+    ''' With Resume Next, a page that fails to load is skipped, a field a listing lacks stays empty,
+    ''' and the loop goes on. Columns are added only when the grid has none, which is also the
+    ''' state Button3 leaves it in.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
