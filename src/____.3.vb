@@ -61,7 +61,7 @@ Public Class 变动提醒
             Dim Html = Gethtml(itemNumId)
             ' This strips the JSONP callback wrapper so the rest parses as JSON.
             Html = Replace(Html, "mtopjsonp1(", "")
-            Html = Strings.Left(Html, InStrRev(Html, ")") - 1)
+            Html = Mid(Html, 1, InStrRev(Html, ")") - 1)
             ' What this item's answer lacks stays empty, not the previous item's.
             title = Nothing : price = Nothing
             Dim jo As Newtonsoft.Json.Linq.JObject = Nothing
