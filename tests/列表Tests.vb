@@ -22,11 +22,9 @@ Public Class 列表Tests
         Assert.Equal({"已完成！"}, 消息)
 
         ' Saved over a larger earlier file, the workbook ends with its zip directory's last record.
-        Dim file = 临时文件("京东评价.xlsx")
-        IO.File.WriteAllBytes(file, New Byte(99999) {})
+        Dim file = 旧文件("京东评价.xlsx")
         点击(form, "Button2", file)
-        Dim bytes = IO.File.ReadAllBytes(file)
-        Assert.Equal({&H50, &H4B, 5, 6}, bytes.Skip(bytes.Length - 22).Take(4).Select(Function(b) CInt(b)))
+        无旧尾(file)
         Dim sheet = 读表(file)
         Assert.Equal("SKU ID|用户ID|评分|评价|评价日期", sheet(0))
         Assert.Equal("100012345|10480000000|5|质量很好，和图片一样（第1条）|2017/05/01", sheet(1))
@@ -103,8 +101,9 @@ Public Class 列表Tests
         Assert.True(控件(form, "Button2").Enabled)
         Assert.True(控件(form, "Button3").Enabled)
 
-        Dim file = 临时文件("蘑菇街.xlsx")
+        Dim file = 旧文件("蘑菇街.xlsx")
         点击(form, "Button2", file)
+        无旧尾(file)
         Assert.Equal({"店铺名|标题|产品连接|销量|收藏数|价格_折扣价|属性"}.Concat(rows), 读表(file))
 
         点击(form, "Button3")

@@ -17,8 +17,9 @@ Public Class 挖词Tests
         Assert.Equal(rows.Count, rows.Select(Function(r) Split(r, "|")(1)).Distinct().Count())
         Assert.Equal("挖词结果:20个词", 控件(form, "GroupBox2").Text)
 
-        Dim file = 临时文件("亚马逊.xlsx")
+        Dim file = 旧文件("亚马逊.xlsx")
         点击(form, "Button3", file)
+        无旧尾(file)
         Assert.Equal({"词根|关键词|来源|层级"}.Concat(rows), 读表(file))
 
         控件(form, "TextBox1").Text = "夏"
@@ -68,6 +69,10 @@ Public Class 挖词Tests
         ' Related words are searched for theirs too.
         Assert.Contains(rows, Function(r) r.StartsWith("透明手机壳|") And r.EndsWith("|相关词|2"))
         Assert.True(控件(form, "Button3").Enabled)
+        Dim file = 旧文件("百度.xlsx")
+        点击(form, "Button3", file)
+        无旧尾(file)
+        Assert.Equal({"词根|关键词|来源|层级"}.Concat(rows), 读表(file))
         点击(form, "Button2")
         Assert.Empty(表格(form))
 
@@ -94,6 +99,10 @@ Public Class 挖词Tests
         Assert.Contains("连衣裙夏|相关词|1|连衣裙", rows)
         Assert.Contains("连衣裙夏季新款|相关词|1|长款连衣裙", rows)
         Assert.Equal(rows.Count, rows.Select(Function(r) Split(r, "|")(3)).Distinct().Count())
+        Dim file = 旧文件("头条挖词.xlsx")
+        点击(form, "Button3", file)
+        无旧尾(file)
+        Assert.Equal({"词根|来源|层级|关键词"}.Concat(rows), 读表(file))
         点击(form, "Button2")
         Assert.Empty(表格(form))
     End Sub

@@ -139,8 +139,9 @@ Public Class 淘宝Tests
         Assert.Equal(7, rows.Count)
         Assert.Equal("1|2|https://item.taobao.com/item.htm?id=5210084|便携户外保温杯男|5210084|4997|108.75|72.50|0.00|767|北京|膳魔师官方旗舰店|天猫|", 去时间(rows)(1))
 
-        Dim file = 临时文件("淘宝排名.xlsx")
+        Dim file = 旧文件("淘宝排名.xlsx")
         点击(form, "Button2", file)
+        无旧尾(file)
         Dim sheet = 读表(file)
         Assert.Equal("时间|页码|排名|链接|宝贝标题|宝贝ID|销量（人数）|一口价|折扣价|运费|评价人数|地域|旺旺|店铺类型|信誉", sheet(0))
         Assert.Equal("1|2|https://item.taobao.com/item.htm?id=5210084|便携户外保温杯男|5210084|4997|108.75|72.5|0|767|北京|膳魔师官方旗舰店|天猫", 去时间(sheet.ToList())(2))

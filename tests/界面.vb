@@ -107,6 +107,19 @@ Public MustInherit Class 界面
         Return file
     End Function
 
+    ''' <summary>A path in the temporary folder holding an earlier file of 100,000 bytes, larger than a workbook.</summary>
+    Protected Shared Function 旧文件(name As String) As String
+        Dim file = 临时文件(name)
+        IO.File.WriteAllBytes(file, New Byte(99999) {})
+        Return file
+    End Function
+
+    ''' <summary>A workbook saved over a larger file ends with its zip directory's last record, not the old bytes.</summary>
+    Protected Shared Sub 无旧尾(file As String)
+        Dim bytes = IO.File.ReadAllBytes(file)
+        Assert.Equal({&H50, &H4B, 5, 6}, bytes.Skip(bytes.Length - 22).Take(4).Select(Function(b) CInt(b)))
+    End Sub
+
     ''' <summary>Pumps messages until the condition holds, for at most the given seconds.</summary>
     Protected Shared Sub 等待(condition As Func(Of Boolean), Optional seconds As Double = 20)
         Dim deadline = Now.AddSeconds(seconds)
