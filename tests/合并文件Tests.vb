@@ -58,5 +58,13 @@ Public Class 合并文件Tests
         点击(form, "Button3")
         Assert.Equal({"合并失败！"}, 消息)
         Assert.False(IO.File.Exists(控件(form, "TextBox2").Text))
+
+        ' A report that won't open is passed over, not taken for the one before it, and the merge is told failed.
+        日报(IO.Path.Combine(folder, "关键词效果分析2017-05-02_PC.xls"), {"手机壳", 2, 800, 40, 0.05, 50, 30, 1.67, 0.3, 2, 2, 39.8, 0.07})
+        IO.File.WriteAllText(IO.Path.Combine(folder, "关键词效果分析2017-05-03_PC.xls"), "坏")
+        IO.File.WriteAllText(IO.Path.Combine(folder, "关键词效果分析2017-05-04_PC.xls"), "坏")
+        点击(form, "Button3")
+        Assert.Equal({"合并失败！", "合并失败！"}, 消息)
+        Assert.Equal({"PC|2017-05-02|手机壳|2|800|40|0.05|50|30|1.67|0.3|2|2|39.8|0.07"}, 读表(控件(form, "TextBox2").Text).Skip(1))
     End Sub
 End Class
