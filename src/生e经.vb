@@ -14,7 +14,7 @@ Public Class 生e经
 
     End Sub
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub 生e经_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
         ' The data-type names are added here, and every branch in Button2_Click and shu compares
         ' against these exact strings.
@@ -40,11 +40,11 @@ Public Class 生e经
 
             Select Case K
 
-                Case CInt(Asc("0")) To CInt(Asc("9")), CInt(Asc("A")) To CInt(Asc("Z")), CInt(Asc("a")) To CInt(Asc("z"))
+                Case Asc("0") To Asc("9"), Asc("A") To Asc("Z"), Asc("a") To Asc("z")
 
                     strText = strText & Chr(K)
 
-                Case CInt(Asc(Space(1)))
+                Case Asc(" ")
 
                     strText = strText & "+"
 
