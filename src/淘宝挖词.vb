@@ -133,13 +133,13 @@ Public Class 淘宝挖词
         Dim a = Split(Me.TextBox1.Text, vbCrLf)
         For i = 0 To UBound(a)
             Dim f = 0, d = 0, k = 0, m = 0
-            url = UrlEncode(CStr(a(i)), System.Text.Encoding.UTF8)
+            url = UrlEncode(a(i), System.Text.Encoding.UTF8)
             ' This URL has no callback parameter, so the reply goes to the parser without
             ' stripping.
             url = "http://suggest.taobao.com/sug?code=utf-8&q=" & url & "&k=1&area=c2c&bucketid=20"
             Dim html = Gethtml(url)
 
-            Dim jo As Newtonsoft.Json.Linq.JObject = JsonConvert.DeserializeObject(CStr(html))
+            Dim jo As Newtonsoft.Json.Linq.JObject = JsonConvert.DeserializeObject(html)
             For j = 0 To jo.Item("result").Count - 1
                 Dim n = Replace(jo("result")(j)(0).ToString, "<b>", "")
                 n = Replace(n, "</b>", "")
@@ -150,7 +150,7 @@ Public Class 淘宝挖词
                     url = "http://suggest.taobao.com/sug?code=utf-8&q=" & url & "&k=1&area=c2c&bucketid=20"
                     html = Gethtml(url)
 
-                    Dim jo1 As Newtonsoft.Json.Linq.JObject = JsonConvert.DeserializeObject(CStr(html))
+                    Dim jo1 As Newtonsoft.Json.Linq.JObject = JsonConvert.DeserializeObject(html)
                     For c = 0 To jo1.Item("result").Count - 1
                         Application.DoEvents()
                         ' A Stop click sets flag during DoEvents. It is reset before leaving so
@@ -182,8 +182,6 @@ Public Class 淘宝挖词
                 s = DataGridView1.RowCount - 1
                 If j1 > s Then Exit For
                 If DataGridView1.Item(1, i1).Value.ToString = DataGridView1.Item(1, j1).Value.ToString Then
-                    Dim aaa = DataGridView1.Item(2, i1).Value
-                    Dim bbb = DataGridView1.Item(2, j1).Value
                     DataGridView1.Item(2, i1).Value = DataGridView1.Item(2, i1).Value & ";" & DataGridView1.Item(2, j1).Value
                     DataGridView1.Rows.Remove(DataGridView1.Rows.Item(j1))
                     j1 = j1 - 1
@@ -211,7 +209,7 @@ Public Class 淘宝挖词
                 Dim a1 = InStr(1, html, "g_page_config = ") + Len("g_page_config = ")
                 Dim a2 = InStr(a1, html, "g_srp_loadCss()") - Len(";     ")
                 html = Mid(html, a1, a2 - a1)
-                Dim jo1 As Newtonsoft.Json.Linq.JObject = JsonConvert.DeserializeObject(CStr(html))
+                Dim jo1 As Newtonsoft.Json.Linq.JObject = JsonConvert.DeserializeObject(html)
                 For j = 0 To jo1("mainInfo")("traceInfo")("traceData")("rsKeywords").Count - 1
                     ' Related rows get an empty count so the lookup below fills it.
                     DataGridView1.Rows.Add(DataGridView1.Item(1, i).Value.ToString, jo1("mainInfo")("traceInfo")("traceData")("rsKeywords")(j).ToString, "相关词", 1, "")
@@ -226,8 +224,6 @@ Public Class 淘宝挖词
                     s = DataGridView1.RowCount - 1
                     If j1 > s Then Exit For
                     If DataGridView1.Item(1, i1).Value.ToString = DataGridView1.Item(1, j1).Value.ToString Then
-                        Dim aaa = DataGridView1.Item(2, i1).Value
-                        Dim bbb = DataGridView1.Item(2, j1).Value
                         DataGridView1.Item(2, i1).Value = DataGridView1.Item(2, i1).Value & ";" & DataGridView1.Item(2, j1).Value
                         DataGridView1.Rows.Remove(DataGridView1.Rows.Item(j1))
                         j1 = j1 - 1
