@@ -73,8 +73,8 @@ Public Class 店铺查询
         ' Any failure (missing JSON field, bad number, negative Mid length, progress value out of
         ' range) jumps to ending, which shows it. Rows already added stay in the grid.
         On Error GoTo ending
-        Dim allprice
-        Dim text1
+        Dim shopLink
+        Dim pageCount
         Dim myStr As String
         Dim html, Start, Ends, homeEnd, searchUrl
         Dim page
@@ -82,7 +82,7 @@ Public Class 店铺查询
         If TextBox1.Text = "" Then
             Exit Sub
         End If
-        allprice = TextBox1.Text
+        shopLink = TextBox1.Text
         sum_sales_price = 0
         sum_sales_amount = 0
 
@@ -94,17 +94,17 @@ Public Class 店铺查询
 
         ' The check for "hk" comes before the check for "tmall", so a link containing both takes
         ' this branch.
-        If InStr(1, allprice, "hk") > 0 Then
+        If InStr(1, shopLink, "hk") > 0 Then
             ' shopId runs up to the next semicolon and userId up to the next double quote. If a
             ' marker is missing, InStr returns 0, so reading starts near the top of the page.
             Start = InStr(1, html, "shopId=") + Len("shopId=")
             Ends = InStr(Start, html, ";")
-            Dim text2 = Mid(html, Start, Ends - Start)
+            Dim shopId = Mid(html, Start, Ends - Start)
 
             Start = InStr(1, html, "userId=") + Len("userId=")
             Ends = InStr(Start, html, Chr(34))
-            Dim undef = Mid(html, Start, Ends - Start)
-            myStr = "https://hkjebn.m.tmall.com/shop/shop_auction_search.do?suid=" & undef & "&sort=s&p=1&from=h5&shop_id=" & text2 & "&ajson=1&_tm_source=tmallsearch"
+            Dim userId = Mid(html, Start, Ends - Start)
+            myStr = "https://hkjebn.m.tmall.com/shop/shop_auction_search.do?suid=" & userId & "&sort=s&p=1&from=h5&shop_id=" & shopId & "&ajson=1&_tm_source=tmallsearch"
             html = Gethtml(myStr)
             Sleep(1000)
 
@@ -129,7 +129,7 @@ Public Class 店铺查询
             ' Page 1 was read above, so a shop with one page skips this loop.
             For page = 2 To total_page
                 ProgressBar1.Value = page
-                myStr = "https://hkjebn.m.tmall.com/shop/shop_auction_search.do?suid=" & undef & "&sort=s&p=" & page & "&from=h5&shop_id=" & text2 & "&ajson=1&_tm_source=tmallsearch"
+                myStr = "https://hkjebn.m.tmall.com/shop/shop_auction_search.do?suid=" & userId & "&sort=s&p=" & page & "&from=h5&shop_id=" & shopId & "&ajson=1&_tm_source=tmallsearch"
                 html = Gethtml(myStr)
                 Sleep(1000)
 
@@ -151,12 +151,12 @@ Public Class 店铺查询
         ElseIf InStr(1, myStr, "tmall") > 0 Then
             Start = InStr(1, html, "shopId=") + Len("shopId=")
             Ends = InStr(Start, html, ";")
-            Dim text2 = Mid(html, Start, Ends - Start)
+            Dim shopId = Mid(html, Start, Ends - Start)
 
             Start = InStr(1, html, "userId=") + Len("userId=")
             Ends = InStr(Start, html, Chr(34))
-            Dim undef = Mid(html, Start, Ends - Start)
-            myStr = "https://amlxl.m.tmall.com/shop/shop_auction_search.do?suid=" & undef & "&sort=s&p=1&page_size=12&from=h5&shop_id=" & text2 & "&ajson=1&_tm_source=tmallsearch"
+            Dim userId = Mid(html, Start, Ends - Start)
+            myStr = "https://amlxl.m.tmall.com/shop/shop_auction_search.do?suid=" & userId & "&sort=s&p=1&page_size=12&from=h5&shop_id=" & shopId & "&ajson=1&_tm_source=tmallsearch"
             html = Gethtml(myStr)
             Sleep(1000)
 
@@ -181,7 +181,7 @@ Public Class 店铺查询
             Next
             For page = 2 To total_page
 
-                myStr = "https://amlxl.m.tmall.com/shop/shop_auction_search.do?suid=" & undef & "&sort=s&p=" & page & "&page_size=12&from=h5&shop_id=" & text2 & "&ajson=1&_tm_source=tmallsearch"
+                myStr = "https://amlxl.m.tmall.com/shop/shop_auction_search.do?suid=" & userId & "&sort=s&p=" & page & "&page_size=12&from=h5&shop_id=" & shopId & "&ajson=1&_tm_source=tmallsearch"
                 html = Gethtml(myStr)
                 Sleep(1000)
 
@@ -201,9 +201,8 @@ Public Class 店铺查询
             Text_goods.Text = CInt(jsonObj("total_results").ToString)
         Else
 
-            homeEnd = InStr(1, allprice, "com") + 2
-            myStr = Mid(allprice, 1, homeEnd)
-            myStr = Mid(allprice, 1, homeEnd)
+            homeEnd = InStr(1, shopLink, "com") + 2
+            myStr = Mid(shopLink, 1, homeEnd)
             myStr = myStr & "/search.htm?"
             html = GetUCIE(myStr)
 
@@ -220,17 +219,17 @@ Public Class 店铺查询
             searchUrl = Mid(html, Start, Ends - Start)
             ' Removing "amp;" turns each "&amp;" into "&" so the URL can be requested.
             searchUrl = Replace(searchUrl, "amp;", "")
-            myStr = Mid(allprice, 1, homeEnd)
+            myStr = Mid(shopLink, 1, homeEnd)
             myStr = myStr & searchUrl
             html = GetUCIE(myStr)
             '主页取页数
             Start = InStr(1, html, "page-info\") + Len("page-info\") + 4
             Ends = InStr(Start, html, "<")
-            text1 = Mid(html, Start, Ends - Start)
+            pageCount = Mid(html, Start, Ends - Start)
             ' Val gives 0 for text without leading digits, and then the progress value of 1
             ' exceeds a Maximum of 0.
-            text1 = Val(text1)
-            ProgressBar1.Maximum = text1
+            pageCount = Val(pageCount)
+            ProgressBar1.Maximum = pageCount
             '总数据
             Dim Strs() As String = Split(html, "评论")
             Dim end1 = UBound(Strs)
@@ -250,7 +249,7 @@ Public Class 店铺查询
                 Start = InStr(Start, Strs(i), "<img alt=\") + Len("<img alt=\") + 1
                 Ends = InStr(Start, Strs(i), "\")
                 Dim name As String = Mid(Strs(i), Start, Ends - Start)
-                DataGridView1.Rows(addtotal).Cells(2).Value = CStr(name)
+                DataGridView1.Rows(addtotal).Cells(2).Value = name
                 ' Searching from Ends keeps the price lookup after the name in the same block.
                 Start = InStr(Ends, Strs(i), "c-price\") + Len("c-price\") + 2
 
@@ -276,14 +275,14 @@ Public Class 店铺查询
             '多页
             Strs = Split(html, "J_SearchAsync\")
             ' The number of "J_SearchAsync\" occurrences is used as the page count.
-            text1 = UBound(Strs)
+            pageCount = UBound(Strs)
             begin = end1
-            If text1 > 1 Then
-                For page = 2 To text1
+            If pageCount > 1 Then
+                For page = 2 To pageCount
                     ' Each page reloads search.htm to get the async search URL again, then adds
                     ' pageNo.
                     ProgressBar1.Value = page
-                    myStr = Mid(allprice, 1, homeEnd)
+                    myStr = Mid(shopLink, 1, homeEnd)
                     myStr = myStr & "/search.htm?"
                     html = GetUCIE(myStr)
                     Sleep(600)
@@ -292,7 +291,7 @@ Public Class 店铺查询
                     Ends = InStr(Start, html, Chr(34))
                     searchUrl = Mid(html, Start, Ends - Start)
                     searchUrl = Replace(searchUrl, "amp;", "")
-                    myStr = Mid(allprice, 1, homeEnd)
+                    myStr = Mid(shopLink, 1, homeEnd)
                     myStr = myStr & searchUrl & "&pageNo=" & page
                     html = GetUCIE(myStr)
 
@@ -311,7 +310,7 @@ Public Class 店铺查询
                         Start = InStr(Start, Strs(i), "<img alt=\") + Len("<img alt=\") + 1
                         Ends = InStr(Start, Strs(i), "\")
                         Dim name As String = Mid(Strs(i), Start, Ends - Start)
-                        DataGridView1.Rows(addtotal).Cells(2).Value = CStr(name)
+                        DataGridView1.Rows(addtotal).Cells(2).Value = name
                         Start = InStr(Ends, Strs(i), "c-price\") + Len("c-price\") + 2
                         Ends = InStr(Start, Strs(i), "</span>")
                         Dim price = Mid(Strs(i), Start, Ends - Start)
