@@ -1,6 +1,6 @@
 Imports System.Web
 Public Class 生成二维码
-    Dim road
+    Dim picturePath
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
         Dim url = "https://s.m.taobao.com/h5?"
@@ -25,20 +25,20 @@ Public Class 生成二维码
         If Err.Number <> 0 Then MsgBox("出错：" & Err.Description) : Exit Sub
         PictureBox1.ImageLocation = Application.StartupPath & "\二维码图\" & TextBox1.Text & id2 & ".png"
         ' Remembered so the picture click can copy this file.
-        road = Application.StartupPath & "\二维码图\" & TextBox1.Text & id2 & ".png"
+        picturePath = Application.StartupPath & "\二维码图\" & TextBox1.Text & id2 & ".png"
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         '保存文件
         ' Until a picture is made there is nothing to save.
-        If road Is Nothing Then Exit Sub
+        If picturePath Is Nothing Then Exit Sub
         Dim f As New SaveFileDialog
         f.Filter = "(.png)|*.png"
         If f.ShowDialog = DialogResult.Cancel Then Exit Sub
-        Dim road1 As String
-        road1 = f.FileName
+        Dim savePath As String
+        savePath = f.FileName
         ' An existing file at the chosen path is overwritten.
-        FileIO.FileSystem.CopyFile(road, road1, True)
+        FileIO.FileSystem.CopyFile(picturePath, savePath, True)
         MsgBox("已完成！")
     End Sub
 
