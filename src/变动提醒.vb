@@ -49,7 +49,7 @@ Public Class 变动提醒
         ' The interval is typed in minutes and converted to milliseconds, so 60 gives 3,600,000.
         Timer2.Interval = TextBox2.Text * 60000
         Dim ids As Object = Split(TextBox1.Text, vbCrLf)
-        Dim itemNumId, title, price, StartPos, EndPos
+        Dim itemUrl, title, price, StartPos, EndPos
         Dim oldprice = 0
 
         For id As Object = 0 To UBound(ids)
@@ -57,8 +57,8 @@ Public Class 变动提醒
             ' Button1 sets flag. DoEvents lets that click through; the flag is reset so the next
             ' run starts normally, and the timer stops so no further check follows.
             If flag = True Then flag = False : Timer2.Enabled = False : Exit Sub
-            itemNumId = "https://acs.m.taobao.com/h5/mtop.taobao.detail.getdetail/6.0/?appKey=YOUR_APP_KEY&sign=YOUR_SIGN&api=mtop.taobao.detail.getdetail&v=6.0&ttid=2016%40taobao_h5_2.0.0&isSec=0&ecode=0&AntiFlood=true&AntiCreep=true&H5Request=true&type=jsonp&dataType=jsonp&callback=mtopjsonp1&data=%7B%22exParams%22%3A%22%7B%5C%22id%5C%22%3A%5C%22546748014388%5C%22%2C%5C%22spm%5C%22%3A%5C%220.0.0.0.uLMBfh%5C%22%2C%5C%22abtest%5C%22%3A%5C%2223%5C%22%2C%5C%22rn%5C%22%3A%5C%228e4ccf65d292bba03779ef489fafaf30%5C%22%2C%5C%22sid%5C%22%3A%5C%22YOUR_SID%5C%22%7D%22%2C%22itemNumId%22%3A%22" & Trim(CStr(ids(id))) & "%22%7D"
-            Dim Html = Gethtml(itemNumId)
+            itemUrl = "https://acs.m.taobao.com/h5/mtop.taobao.detail.getdetail/6.0/?appKey=YOUR_APP_KEY&sign=YOUR_SIGN&api=mtop.taobao.detail.getdetail&v=6.0&ttid=2016%40taobao_h5_2.0.0&isSec=0&ecode=0&AntiFlood=true&AntiCreep=true&H5Request=true&type=jsonp&dataType=jsonp&callback=mtopjsonp1&data=%7B%22exParams%22%3A%22%7B%5C%22id%5C%22%3A%5C%22546748014388%5C%22%2C%5C%22spm%5C%22%3A%5C%220.0.0.0.uLMBfh%5C%22%2C%5C%22abtest%5C%22%3A%5C%2223%5C%22%2C%5C%22rn%5C%22%3A%5C%228e4ccf65d292bba03779ef489fafaf30%5C%22%2C%5C%22sid%5C%22%3A%5C%22YOUR_SID%5C%22%7D%22%2C%22itemNumId%22%3A%22" & Trim(CStr(ids(id))) & "%22%7D"
+            Dim Html = Gethtml(itemUrl)
             ' This strips the JSONP callback wrapper so the rest parses as JSON.
             Html = Replace(Html, "mtopjsonp1(", "")
             Html = Mid(Html, 1, InStrRev(Html, ")") - 1)
